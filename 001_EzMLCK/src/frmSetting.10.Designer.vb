@@ -1,0 +1,75 @@
+Partial Class frmSetting
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnMailSoftExecute_4 As Button
+    Friend WithEvents btnMailSoftExecute_5 As Button
+    Friend WithEvents btnMailSoftExecute_6 As Button
+    Friend WithEvents Note15 As Panel
+
+    Friend WithEvents btnDevelop As Button
+
+    Friend WithEvents PercentageProgressBar As PercentageProgressBar
+    Friend WithEvents txtDebugMemo As TextBox
+    Friend WithEvents btnSPAMRead As Button
+    Friend WithEvents lblMessage As Label
+    Friend WithEvents grpFromTo_1 As GroupBox
+    Friend WithEvents chkFromTo_1 As CheckBox
+    Friend WithEvents fromDTP_1 As DateTimePicker
+    Friend WithEvents lblFromTo_1 As Label
+    Friend WithEvents toDTP_1 As DateTimePicker
+    Friend WithEvents grpFromTo_2 As GroupBox
+    Friend WithEvents chkFromTo_2 As CheckBox
+    Friend WithEvents fromDTP_2 As DateTimePicker
+    Friend WithEvents lblFromTo_2 As Label
+    Friend WithEvents toDTP_2 As DateTimePicker
+    Friend WithEvents grpFromTo_3 As GroupBox
+    Friend WithEvents chkFromTo_3 As CheckBox
+    Friend WithEvents fromDTP_3 As DateTimePicker
+    Friend WithEvents lblFromTo_3 As Label
+    Friend WithEvents toDTP_3 As DateTimePicker
+    Friend WithEvents grpFromTo_4 As GroupBox
+    Friend WithEvents chkFromTo_4 As CheckBox
+    Friend WithEvents fromDTP_4 As DateTimePicker
+    Friend WithEvents lblFromTo_4 As Label
+    Friend WithEvents toDTP_4 As DateTimePicker
+    Friend WithEvents grpFromTo_5 As GroupBox
+    Friend WithEvents chkFromTo_5 As CheckBox
+    Friend WithEvents fromDTP_5 As DateTimePicker
+    Friend WithEvents lblFromTo_5 As Label
+    Friend WithEvents toDTP_5 As DateTimePicker
+    Friend WithEvents grpFromTo_6 As GroupBox
+    Friend WithEvents chkFromTo_6 As CheckBox
+    Friend WithEvents fromDTP_6 As DateTimePicker
+    Friend WithEvents lblFromTo_6 As Label
+    Friend WithEvents toDTP_6 As DateTimePicker
+    Friend WithEvents pnlTLS_1 As Panel
+    Friend WithEvents chkTLS13_1 As CheckBox
+    Friend WithEvents chkTLS12_1 As CheckBox
+    Friend WithEvents chkTLS11_1 As CheckBox
+    Friend WithEvents chkTLS10_1 As CheckBox
+    Friend WithEvents pnlTLS_2 As Panel
+    Friend WithEvents chkTLS13_2 As CheckBox
+    Friend WithEvents chkTLS12_2 As CheckBox
+    Friend WithEvents chkTLS11_2 As CheckBox
+    Friend WithEvents chkTLS10_2 As CheckBox
+    Friend WithEvents pnlTLS_3 As Panel
+    Friend WithEvents chkTLS13_3 As CheckBox
+    Friend WithEvents chkTLS12_3 As CheckBox
+    Friend WithEvents chkTLS11_3 As CheckBox
+    Friend WithEvents chkTLS10_3 As CheckBox
+    Friend WithEvents pnlTLS_4 As Panel
+    Friend WithEvents chkTLS13_4 As CheckBox
+    Friend WithEvents chkTLS12_4 As CheckBox
+    Friend WithEvents chkTLS11_4 As CheckBox
+    Friend WithEvents chkTLS10_4 As CheckBox
+    Friend WithEvents pnlTLS_5 As Panel
+    Friend WithEvents chkTLS13_5 As CheckBox
+    Friend WithEvents chkTLS12_5 As CheckBox
+    Friend WithEvents chkTLS11_5 As CheckBox
+    Friend WithEvents chkTLS10_5 As CheckBox
+    Friend WithEvents pnlTLS_6 As Panel
+    Friend WithEvents chkTLS13_6 As CheckBox
+    Friend WithEvents chkTLS12_6 As CheckBox
+    Friend WithEvents chkTLS11_6 As CheckBox
+    Friend WithEvents chkTLS10_6 As CheckBox
+End Class
