@@ -8,7 +8,7 @@ Partial Public Class frmSetting
     '基本設定用変数
 
     'フォームロード時
-    Private Sub frmSetting_Load(sender As Object, e As EventArgs)
+    Private Sub frmSetting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         TreeView.ExpandAll()
         NoteBookEx.PageIndex = 1
@@ -51,7 +51,7 @@ Partial Public Class frmSetting
     End Sub
 
     'フォームCLOSE時
-    Private Sub frmSetting_Closed(sender As Object, e As EventArgs)
+    Private Sub frmSetting_Closed(sender As Object, e As EventArgs) Handles MyBase.FormClosed
         'メールの一覧を表示しているフォームの存在をチェック
         Dim arg As Type = GetType(frmMailRead)
         Dim isExists As Boolean = False
