@@ -417,7 +417,7 @@ Partial Public Class frmSetting
             'Debugレポート初期化
             DebugLog.Clear()
 
-            Screen_MousePointer(Cursors.WaitCursor) = True
+            set_Screen_MousePointer(Cursors.WaitCursor, True)
 
             ' Port here is a mode code, not the port number: 0 = POP3, 1 = POP3+SSL, 2 = IMAP4, 3
             ' = IMAP4+SSL. With neither radio checked it stays at its default of 0.
@@ -468,7 +468,7 @@ Partial Public Class frmSetting
             ' the single error box after the Finally.
             protocol = ex.Message
         Finally
-            Screen_MousePointer(Cursors.Hand) = False
+            set_Screen_MousePointer(Cursors.Hand, False)
         End Try
 
         ' This box is shown after the Try, so the cursor has already been reset when it appears.
