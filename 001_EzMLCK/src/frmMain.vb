@@ -12,8 +12,11 @@ Public Class frmMain
         '//-------------------------------------------------------------
 
         '保存フォルダと設定の読み込み
+        Dim blnFirst As Boolean = Not File.Exists(gAppData_Path & "EzML.ini")
         SaveFolderCheck(gAppData_Path & "EzML.ini")
         Call Ini_Read(gAppData_Path & "EzML.ini")
+        '初回は標準の設定を書き込む
+        If blnFirst Then Call Ini_Write(gAppData_Path & "EzML.ini")
         List_Read()
         MailSoft_Read()
 
