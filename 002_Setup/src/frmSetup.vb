@@ -28,7 +28,6 @@ Public Class frmSetup
     ''' function's message.
     ''' </summary>
     Private Sub BtnInstall_Click(sender As Object, e As EventArgs) Handles BtnInstall.Click
-        Dim Install_Path As String = ""
         If Get_INF() = False Then
             End
         End If

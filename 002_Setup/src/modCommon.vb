@@ -125,7 +125,7 @@ Module modCommon
 
         ' This is late-bound COM, which needs Option Strict Off. CreateShortcut only builds the
         ' object, and the .lnk file is written by Save.
-        Dim WshShell As Object = Activator.CreateInstance(System.Type.GetTypeFromCLSID(New Guid("72C24DD5-D70A-438B-8A42-98424B88AFB8")))
+        Dim WshShell As Object = CreateObject("WScript.Shell")
         Dim newshortcutfilename As Object
         Dim retVal As Boolean = True
         newshortcutfilename = WshShell.CreateShortcut(ShortCutFile)
@@ -147,8 +147,8 @@ Module modCommon
             retVal = False
         Finally
             ' The COM objects are released on both success and failure.
-            Marshal.FinalReleaseComObject(newshortcutfilename)
-            Marshal.FinalReleaseComObject(WshShell)
+            If Marshal.IsComObject(newshortcutfilename) Then Marshal.FinalReleaseComObject(newshortcutfilename)
+            If Marshal.IsComObject(WshShell) Then Marshal.FinalReleaseComObject(WshShell)
         End Try
         Return retVal
     End Function
@@ -195,7 +195,7 @@ Module modCommon
         ShortCutFile = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Startup), ShortCutName & ".lnk")
         ExecuteFile = Install_Path & ExecuteName
 
-        Dim WshShell As Object = Activator.CreateInstance(System.Type.GetTypeFromCLSID(New Guid("72C24DD5-D70A-438B-8A42-98424B88AFB8")))
+        Dim WshShell As Object = CreateObject("WScript.Shell")
         Dim newshortcutfilename As Object
         newshortcutfilename = WshShell.CreateShortcut(ShortCutFile)
         Try
@@ -213,8 +213,8 @@ Module modCommon
             DspMsg("スタートアップのショートカット作成に失敗しました。", "E")
             retVal = False
         Finally
-            Marshal.FinalReleaseComObject(newshortcutfilename)
-            Marshal.FinalReleaseComObject(WshShell)
+            If Marshal.IsComObject(newshortcutfilename) Then Marshal.FinalReleaseComObject(newshortcutfilename)
+            If Marshal.IsComObject(WshShell) Then Marshal.FinalReleaseComObject(WshShell)
         End Try
         If retVal = False Then
             Return False
@@ -267,7 +267,7 @@ Module modCommon
             ShortCutFile = Path.Combine(GroupFolder, ShortCutName & ".lnk")
             ExecuteFile = Install_Path & ExecuteName
 
-            Dim WshShell As Object = Activator.CreateInstance(System.Type.GetTypeFromCLSID(New Guid("72C24DD5-D70A-438B-8A42-98424B88AFB8")))
+            Dim WshShell As Object = CreateObject("WScript.Shell")
             Dim newshortcutfilename As Object
             newshortcutfilename = WshShell.CreateShortcut(ShortCutFile)
             Try
@@ -287,8 +287,8 @@ Module modCommon
                 ' Loop stops at the first failure, and shortcuts already saved are left in place.
                 Exit For
             Finally
-                Marshal.FinalReleaseComObject(newshortcutfilename)
-                Marshal.FinalReleaseComObject(WshShell)
+                If Marshal.IsComObject(newshortcutfilename) Then Marshal.FinalReleaseComObject(newshortcutfilename)
+                If Marshal.IsComObject(WshShell) Then Marshal.FinalReleaseComObject(WshShell)
             End Try
         Next
         Return retVal
