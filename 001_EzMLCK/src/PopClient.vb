@@ -443,9 +443,8 @@ Public Class PopClient
                             ErrMsg = "POP_E5:" & s1
                             Continue For
                         End If
-                        ' The trim removes any leading run of the characters '+', 'O', 'K' and
-                        ' space, not just the literal "+OK " prefix.
-                        s1 = s1.TrimStart(New Char() {"+", "O", "K", " "})
+                        ' 先頭の応答行（+OK だけの行もある）を除いて、ヘッダから始める
+                        s1 = Mid(s1, InStr(s1, vbCrLf) + 2)
                         s1 = s1.TrimEnd(New Char() {"."})
                         s1 = s1 & vbCrLf
                         ' ヘッダを解析する
@@ -619,7 +618,8 @@ Public Class PopClient
                         End If
                     End If
                     Dim lines As String() = s1.Split(New String() {vbCrLf}, StringSplitOptions.None)
-                    If Readed = "" Then
+                    ' 既読にした FLAGS の行が本文の後に別に来る時だけ４行除く（FLAGS が同じ行に入るサーバーもある）
+                    If Readed = "" AndAlso lines.Length > 4 AndAlso lines(lines.Length - 3).StartsWith("*") Then
                         If lines.Length > 4 Then
                             Dim newText As String = String.Join(vbCrLf, lines.Take(lines.Length - 4))
                             s1 = newText

@@ -72,13 +72,191 @@ Public Class frmMain
         '次回のチェック
         SetTimer(MailTimer, Kankaku * 60000, " MailTimer_Tick")
         DoubleClick_Check = False
+        Mail_Check()
     End Sub
 
     Private Sub frmMain_DoubleClick(sender As Object, e As EventArgs) Handles MyBase.DoubleClick
         'すぐにメールチェックする
         DoubleClick_Check = True
         SetTimer(MailTimer, Kankaku * 60000, " frmMain_DoubleClick")
+        Mail_Check()
     End Sub
+
+#Region "メールチェック"
+    'メールをチェックして吹き出しを表示する
+    Private Sub Mail_Check()
+        Mail_Read()
+
+        '新しいメールがある時（ダブルクリックの時はいつも、メールがない時は新着無しでも表示する設定の時）だけ表示する
+        If DoubleClick_Check = False Then
+            If gTotalMailCount = 0 AndAlso NoMailFukidasi = 0 Then Exit Sub
+            If gTotalMailCount > 0 AndAlso gMailMessageID.TrueForAll(Function(s) gSave_MailMessageID.Contains(s)) Then Exit Sub
+        End If
+        Balloon_Show("")
+
+        '音（0:ファイル 1:読み上げ）
+        If SoundOnOff = 1 Then Exit Sub
+        If gTotalMailCount > 0 Then
+            If rbOn = 0 Then Play_Sound(CyakusinFilePath) Else Aquest_Speech(SpeechOnMsg)
+        ElseIf NoMailSound = 0 Then
+            If rbOff = 0 Then Play_Sound(CyakusinFilePath2) Else Aquest_Speech(SpeechOffMsg)
+        End If
+    End Sub
+
+    'すべてのアカウントのメールを調べて、吹き出しの内容を作る
+    '（gMailData、gMailMessageID、gTotalMailCount、gMailKanri、gMailAccount）
+    Friend Shared Sub Mail_Read()
+        Dim lstData As New List(Of String)
+        Dim iKidoku As Integer = 0          '表示しない既読メールの数
+        Dim iNaisyo As Integer = 0          'ナイショメールの数
+        Dim sNow As String = Now.ToString("HH:mm", DateFormat)
+
+        '前回のログは消す
+        DebugLog.Clear()
+        gMailMessageID.Clear()
+        gMailKanri.Clear()
+        gTotalMailCount = 0
+
+        Try
+            If OriginalKidoku = 1 Then DB_Open()
+            For i As Integer = 1 To 6
+                gMailAccount(i) = 1
+                '一時停止、未設定、有効期間の外は調べない
+                If Siyou_data(i) = 1 OrElse ID_data(i) = "" Then Continue For
+                If KIKAN_CHECK(i) = 1 AndAlso Jikan_Check(KIKAN_FR(i), KIKAN_TO(i), sNow) = False Then Continue For
+
+                Dim iNaisyoMae As Integer = iNaisyo
+                Dim lstMail As List(Of String) = Account_Read(i, iKidoku, iNaisyo)
+                Dim iCnt As Integer = lstMail.Count \ 2 + iNaisyo - iNaisyoMae    '送信者と件名の２行で１通
+                If iCnt = 0 Then Continue For
+                gMailAccount(i) = 0
+                gTotalMailCount += iCnt
+
+                If chkKensu = 1 AndAlso chkKensuALL = 1 Then Continue For
+                lstData.Add("K," & ID_data(i))
+                If chkKensu = 1 Then
+                    lstData.Add(String.Format(msgNonKenmei, iCnt))
+                Else
+                    lstData.AddRange(lstMail)
+                End If
+            Next
+        Catch ex As Exception
+            DebugLog.Add("Error:" & ex.Message)
+        Finally
+            If OriginalKidoku = 1 Then DB_Close()
+        End Try
+
+        If chkKensu = 1 Then
+            If chkKensuALL = 1 AndAlso gTotalMailCount > 0 Then lstData.Add(String.Format(msgNonKenmei, gTotalMailCount))
+        ElseIf iNaisyo > 0 Then
+            'ナイショメール（最後に表示したアカウントの下に）
+            If NaisyoNoDispFG = 0 Then
+                lstData.Add("他にも何通か届いています")
+            Else
+                lstData.Add("U," & NaisyoNoDispFG_Name & " <" & NaisyoNoDispFG_Address & ">")
+                lstData.Add("0," & NaisyoNoDispFG_Subject)
+            End If
+        End If
+        If gTotalMailCount = 0 Then lstData.Add(msgNoMail)
+        If iKidoku > 0 Then lstData.Add(String.Format(msgAnyMail, iKidoku))
+        gMailData = lstData
+    End Sub
+
+    '１つのアカウントのメールを調べる（表示するメールの「U,送信者」「フラグ,件名」の行を返す）
+    '迷惑メールはサーバーから削除する
+    Private Shared Function Account_Read(ByVal i As Integer, ByRef iKidoku As Integer, ByRef iNaisyo As Integer) As List(Of String)
+        Dim lstMail As New List(Of String)
+        Dim strErr As String = ""
+        Dim blnDelete As Boolean = False
+
+        '0:POP3 1:POP3(SSL) 2:IMAP4 3:IMAP4(SSL)
+        Dim SSLMode As Integer = If(IMAP(i) = 1, 2, 0) + If(SSL(i) = 1, 1, 0)
+        Dim strTLSVer As String = "0,0,0,0"
+        If SSL(i) = 1 Then strTLSVer = TLS10(i) & "," & TLS11(i) & "," & TLS12(i) & "," & TLS13(i)
+
+        Dim pop As New PopClient(ID_data(i).Trim, Host_data(i).Trim, MailPort(i), SSLMode, strTLSVer, strErr)
+        Try
+            If strErr = "" Then pop.Login(Name_data(i).Trim, Pass_data(i).Trim, strErr, 3)
+            If strErr <> "" Then Throw New Exception(strErr)
+            Dim lstNum As ArrayList = pop.GetList(strErr)
+            If strErr <> "" Then Throw New Exception(strErr)
+
+            For Each num As String In lstNum
+                If num = "" Then Continue For
+                Dim sReaded As String = ""
+                Dim h As New MailHeader(pop.GetMail(num, sReaded, strErr))
+                If strErr <> "" Then
+                    DebugLog.Add("[" & ID_data(i) & "]" & strErr)
+                    Continue For
+                End If
+                Dim sFrom As String = MailHeader.Decode(h("From:")(0))
+                Dim sSubject As String = MailHeader.Decode(h("Subject:")(0))
+                Dim sMessageID As String = h("Message-ID:")(0)
+                If sMessageID = "" Then sMessageID = CreateMD5(sSubject & h("Date:")(0))
+
+                '迷惑メール（件名か送信者のアドレスに迷惑リストの文字がある）はサーバーから削除する
+                If meiwaku = 1 AndAlso Not (KidokuTaisyougai = 1 AndAlso sReaded = "RO") AndAlso
+                    (List_Match(MeiwakuList, sSubject) OrElse List_Match(MeiwakuList, Mail_Address(sFrom))) Then
+                    If meiwakuSave2File = 1 Then
+                        Dim sBody As String = New Mail(pop.GetMail2(num, "", strErr)).Body.Text
+                        File.AppendAllText(gAppData_Path & "Meiwaku.txt", sBody & vbCrLf, System.Text.Encoding.UTF8)
+                    End If
+                    pop.Del(num, strErr)
+                    DebugLog.Add("迷惑メール削除:" & sSubject)
+                    blnDelete = True
+                    Continue For
+                End If
+
+                '既読（サーバーで既読、このソフトで既読にした）
+                Dim blnDB As Boolean = (OriginalKidoku = 1 AndAlso Read_MessageID(sMessageID))
+                If Kidoku_Mail = 1 AndAlso (sReaded = "RO" OrElse blnDB) Then
+                    iKidoku += 1
+                    Continue For
+                End If
+
+                'ナイショメール（0:秘密リストの送信者 1:それ以外）
+                If List_Match(HimituList, sFrom) = (NaisyoFG = 0) Then
+                    If NaisyoNoDispFG = 1 Then Continue For
+                    iNaisyo += 1
+                Else
+                    '1:既読 2:メーリングリスト 8:このソフトで既読
+                    Dim iFlag As Integer = If(sReaded = "RO", 1, 0) Or If(blnDB, 8, 0) Or
+                        If(List_Match(MailingList, Mail_Address(MailHeader.Decode(h("Reply-To:")(0)))), 2, 0)
+                    lstMail.Add("U," & sFrom)
+                    lstMail.Add(Hex(iFlag) & "," & sSubject)
+                End If
+                gMailMessageID.Add(sMessageID)
+                gMailKanri.Add(New MKNR With {.sMessageID = sMessageID, .sYYYYMMDD = Now.ToString("yyyyMMdd", DateFormat), .sStatus = sReaded})
+            Next
+
+            If blnDelete Then pop.Del_Execute(strErr)
+            pop.Close(strErr)
+        Catch ex As Exception
+            DebugLog.Add("[" & ID_data(i) & "]" & ex.Message)
+        Finally
+            pop.Dispose()
+        End Try
+        Return lstMail
+    End Function
+
+    '文字列にリストのどれかが含まれるか（大文字小文字は区別しない）
+    Private Shared Function List_Match(ByVal lst As List(Of String), ByVal s As String) As Boolean
+        Return lst.Exists(Function(w) w.Trim <> "" AndAlso InStr(s, w.Trim, CompareMethod.Text) > 0)
+    End Function
+
+    'メールアドレスだけ取り出す（<>の中、なければ全体）
+    Private Shared Function Mail_Address(ByVal s As String) As String
+        Dim kakkoInt As Integer = InStr(s, "<")
+        If kakkoInt > 0 Then s = Mid(s, kakkoInt).Replace("<", "").Replace(">", "")
+        Return s.Trim
+    End Function
+
+    '有効期間の中か（開始より終了が前の時は日をまたぐ）
+    Private Shared Function Jikan_Check(ByVal sFR As String, ByVal sTO As String, ByVal sNow As String) As Boolean
+        If sFR <= sTO Then Return sFR <= sNow AndAlso sNow <= sTO
+        Return sFR <= sNow OrElse sNow <= sTO
+    End Function
+#End Region
 
 #Region "おしらせタイマー"
     Private Sub OsiraseTimer_Tick(sender As Object, e As EventArgs) Handles OsiraseTimer.Tick
