@@ -119,6 +119,23 @@ static void find(char **lines, int n, const char *app, const char *key, int *s, 
     if (*s >= 0) *e = n;
 }
 
+/* Mono は VB の Declare の ByVal String を参照で渡し、呼出しの後で元の「文字数」分のバイトを
+ * UTF-8 として読み戻す。日本語だと文字の途中で切れて例外になるので、読み戻される範囲を空白に
+ * しておく (IniFile は読み戻された値を使わない)。ASCII だけの文字列はそのまま。 */
+static void fit_back(const char *cs)
+{
+    char *s = (char *)cs;
+    size_t n = 0;
+    unsigned char *p;
+    int wide = 0;
+    if (!s) return;
+    for (p = (unsigned char *)s; *p; p++) {
+        if (*p >= 0x80) wide = 1;
+        if ((*p & 0xC0) != 0x80) n += (*p >= 0xF0) ? 2 : 1;
+    }
+    if (wide) memset(s, ' ', n);
+}
+
 int GetPrivateProfileString(const char *app, const char *key, const char *def,
                             char *ret, int size, const char *file)
 {
@@ -141,6 +158,7 @@ int GetPrivateProfileString(const char *app, const char *key, const char *def,
     memcpy(ret, val, len);
     ret[len] = '\0';
     free(lines); free(text);
+    fit_back(app); fit_back(key); fit_back(def); fit_back(file);
     return len;
 }
 
@@ -171,6 +189,7 @@ int WritePrivateProfileString(const char *app, const char *key, const char *val,
     ok = f && fwrite(sj, 1, sl, f) == sl;
     if (f) fclose(f);
     free(sj); free(out); free(lines); free(text);
+    fit_back(app); fit_back(key); fit_back(val); fit_back(file);
     return ok;
 }
 
