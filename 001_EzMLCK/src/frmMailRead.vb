@@ -19,6 +19,8 @@ Public Class frmMailRead
 
         RichTextBox.Text = ""
         RichTextBox.Visible = True
+        'WebView2が使えるまで隠す（Monoでは描画(BeginPaint)で落ちる）
+        WebViewBrowser.Visible = False
 
         System.IO.Directory.CreateDirectory(modCommon.gTempPath & "EzML_MailData\")
 

@@ -14,7 +14,15 @@ Namespace TKMP.Reader
 
         ''' <param name="HeaderOnly">ヘッダだけを読むか（呼び出し元は False＝全体を読む、だけなので使わない）</param>
         Public Sub New(ByVal FilePath As String, ByVal HeaderOnly As Boolean)
-            message = MimeMessage.Load(FilePath)
+            '先頭のヘッダでない行（POP3 の応答 "+OK 358 octets" の残りなど）は読み飛ばす
+            Dim bytes() As Byte = System.IO.File.ReadAllBytes(FilePath)
+            Dim iStart As Integer = 0
+            Do
+                Dim iEnd As Integer = Array.IndexOf(bytes, CByte(10), iStart)
+                If iEnd < 0 OrElse System.Text.RegularExpressions.Regex.IsMatch(System.Text.Encoding.ASCII.GetString(bytes, iStart, iEnd - iStart), "^[^\s:]+:") Then Exit Do
+                iStart = iEnd + 1
+            Loop
+            message = MimeMessage.Load(New System.IO.MemoryStream(bytes, iStart, bytes.Length - iStart))
             For Each mp As MimePart In message.Attachments.OfType(Of MimePart)()
                 lst_File.Add(New File(mp))
             Next
