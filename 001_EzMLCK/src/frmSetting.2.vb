@@ -329,6 +329,7 @@ Partial Public Class frmSetting
         Else
             chkMeiwaku.Checked = False
         End If
+        chkMeiwaku_CheckedChanged(chkMeiwaku, Nothing)
         If meiwakuSave2File = 1 Then
             chkMeiwakuArchive.Checked = True
         Else
