@@ -23,7 +23,8 @@ MONO_IOMAP=all timeout 1800 xvfb-run -a -s "-screen 0 1024x768x24" \
 RC=${PIPESTATUS[0]}
 
 # xunit の集計 (Total, Errors, Failed, Skipped) を足し合わせる
-awk -F'[:,] *' '/Total: [0-9]+, Errors/ { t+=$3; e+=$5; f+=$7; s+=$9 }
-  END { printf "%d passed, %d failed", t-e-f-s, e+f; if (s) printf ", %d skipped", s; print "" }' "$LOG"
+sed -n 's/.*Total: *\([0-9]*\), Errors: *\([0-9]*\), Failed: *\([0-9]*\), Skipped: *\([0-9]*\).*/\1 \2 \3 \4/p' "$LOG" |
+  awk '{ t+=$1; e+=$2; f+=$3; s+=$4 }
+    END { printf "%d passed, %d failed", t-e-f-s, e+f; if (s) printf ", %d skipped", s; print "" }'
 rm -f "$LOG"
 exit $RC
