@@ -10,6 +10,7 @@ Public Class SettingTest
         gAppData_Path = Path.Combine(Path.GetTempPath(), "ezml-setting-" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
         Directory.CreateDirectory(gAppData_Path)
         Ini_Read(gAppData_Path & "EzML.ini")
+        List_Read()
         Dim frm As New frmSetting
         frm.Show()
         Return frm
