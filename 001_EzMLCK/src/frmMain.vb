@@ -3,7 +3,6 @@ Imports System.IO
 Public Class frmMain
 
     Private WithEvents mnuStart As StartMenus
-    Private mnuNewVersion As ToolStripMenuItem
 
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         '//-------------------------------------------------------------
@@ -33,7 +32,7 @@ Public Class frmMain
         mnuStart.Items.Add("設定", My.Resources.SETTING, AddressOf mnuSetting_Click)
         mnuStart.Items.Add("通信レポート", My.Resources.Report, AddressOf mnuReport_Click)
         mnuStart.Items.Add(New ToolStripSeparator)
-        mnuNewVersion = mnuStart.Items.Add("最新バージョンチェック", My.Resources.NEWVERSION, AddressOf mnuNewVersion_Click)
+        mnuStart.Items.Add("最新バージョンチェック", My.Resources.NEWVERSION, AddressOf mnuNewVersion_Click)
         mnuStart.Items.Add("作者からのおしらせ", My.Resources.OSIRASE, AddressOf mnuOsirase_Click)
         mnuStart.Items.Add("ヘルプ", My.Resources.HELP, AddressOf mnuHelp_Click)
         mnuStart.Items.Add("ホームページ", My.Resources.URLFile, AddressOf mnuHomePage_Click)
