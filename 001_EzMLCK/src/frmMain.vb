@@ -26,19 +26,19 @@ Public Class frmMain
         Me.Top = Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height
         Setting_Apply()
 
-        'メニュー
+        'メニュー（絵は項目の左に重ねて描かれるので、文字は空白の後から始める）
         mnuStart = New StartMenus
-        mnuStart.Items.Add("メールソフト起動", My.Resources.mailsoft, AddressOf mnuMailSoft_Click)
-        mnuStart.Items.Add("設定", My.Resources.SETTING, AddressOf mnuSetting_Click)
-        mnuStart.Items.Add("通信レポート", My.Resources.Report, AddressOf mnuReport_Click)
+        mnuStart.Items.Add("　メールソフト起動", My.Resources.mailsoft, AddressOf mnuMailSoft_Click)
+        mnuStart.Items.Add("　設定", My.Resources.SETTING, AddressOf mnuSetting_Click)
+        mnuStart.Items.Add("　通信レポート", My.Resources.Report, AddressOf mnuReport_Click)
         mnuStart.Items.Add(New ToolStripSeparator)
-        mnuStart.Items.Add("最新バージョンチェック", My.Resources.NEWVERSION, AddressOf mnuNewVersion_Click)
-        mnuStart.Items.Add("作者からのおしらせ", My.Resources.OSIRASE, AddressOf mnuOsirase_Click)
-        mnuStart.Items.Add("ヘルプ", My.Resources.HELP, AddressOf mnuHelp_Click)
-        mnuStart.Items.Add("ホームページ", My.Resources.URLFile, AddressOf mnuHomePage_Click)
-        mnuStart.Items.Add("バージョン情報", My.Resources.imgVersion, AddressOf mnuVersion_Click)
+        mnuStart.Items.Add("　最新バージョンチェック", My.Resources.NEWVERSION, AddressOf mnuNewVersion_Click)
+        mnuStart.Items.Add("　作者からのおしらせ", My.Resources.OSIRASE, AddressOf mnuOsirase_Click)
+        mnuStart.Items.Add("　ヘルプ", My.Resources.HELP, AddressOf mnuHelp_Click)
+        mnuStart.Items.Add("　ホームページ", My.Resources.URLFile, AddressOf mnuHomePage_Click)
+        mnuStart.Items.Add("　バージョン情報", My.Resources.imgVersion, AddressOf mnuVersion_Click)
         mnuStart.Items.Add(New ToolStripSeparator)
-        mnuStart.Items.Add("終了", My.Resources.imgEXIT, AddressOf mnuExit_Click)
+        mnuStart.Items.Add("　終了", My.Resources.imgEXIT, AddressOf mnuExit_Click)
         Me.ContextMenuStrip = mnuStart
 
         '最新バージョンがあればNewを表示する
@@ -265,13 +265,15 @@ Public Class frmMain
         Save_NowTime = sNow
         If chkSchedule = 1 Then Exit Sub
 
+        '同じ時刻のおしらせは１つの吹き出しに１行ずつ
+        Dim lstData As New List(Of String)
         For Each wSCH As SCH In SchefuleList
-            If wSCH.sTIME = sNow AndAlso Youbi_Check(wSCH.sWeek, Now.DayOfWeek) Then
-                gMailData = New List(Of String) From {wSCH.sMessage}
-                Balloon_Show("おしらせタイマー")
-                Play_Sound(OsiraseFilePath)
-            End If
+            If wSCH.sTIME = sNow AndAlso Youbi_Check(wSCH.sWeek, Now.DayOfWeek) Then lstData.Add(wSCH.sMessage)
         Next
+        If lstData.Count = 0 Then Exit Sub
+        gMailData = lstData
+        Balloon_Show("おしらせタイマー")
+        Play_Sound(OsiraseFilePath)
     End Sub
 
     '曜日コード（A:毎日 B～H:日～土 I:月～金 J:月～土 K:火～土 L:火～日）が当日か
@@ -315,8 +317,10 @@ Public Class frmMain
             wColSort.Add(MailerPath(i))
             Try
                 If UCase(Path.GetFileName(MailerPath(i))) = "EZML.EXE" Then
-                    Dim frm As New frmMailRead
+                    '開いている簡易メールソフトは前に出すだけ
+                    Dim frm As frmMailRead = If(Application.OpenForms.OfType(Of frmMailRead).FirstOrDefault(), New frmMailRead)
                     frm.Show()
+                    frm.BringToFront()
                 Else
                     Process.Start(MailerPath(i), MailParam(i))
                 End If
@@ -351,8 +355,15 @@ Public Class frmMain
     End Function
 
     Private Sub mnuReport_Click(sender As Object, e As EventArgs)
-        '前回のメールチェックのログ
-        DspMsg(String.Join(vbCrLf, gDebugLog), "I")
+        '前回のメールチェックのログ（長くても読めるようにスクロールできる画面で）
+        Using frm As New Form With {.Text = "通信レポート", .Size = New Size(600, 400), .StartPosition = FormStartPosition.CenterScreen}
+            Dim btnClose As New Button With {.Text = "閉じる", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.OK}
+            frm.Controls.Add(New TextBox With {.Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Both, .WordWrap = False,
+                                               .Dock = DockStyle.Fill, .Text = String.Join(vbCrLf, gDebugLog)})
+            frm.Controls.Add(btnClose)
+            frm.AcceptButton = btnClose
+            frm.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Sub mnuVersion_Click(sender As Object, e As EventArgs)

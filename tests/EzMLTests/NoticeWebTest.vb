@@ -15,6 +15,27 @@ Public Class NoticeWebTest
         End Using
     End Sub
 
+    '同じ時刻のおしらせは１つの吹き出しに両方出る
+    <Fact>
+    Public Sub Notices_OfOneMinute_InOneBalloon()
+        Do While Now.Second >= 58        '途中で分が変わらないように
+            Threading.Thread.Sleep(500)
+        Loop
+        Dim sNow As String = Now.ToString("HH:mm")
+        Ini_Read(IO.Path.Combine(IO.Path.GetTempPath(), "none.ini"))
+        modCommon.Save_NowTime = ""
+        SchefuleList.Clear()
+        SchefuleList.Add(New SCH With {.sTIME = sNow, .sWeek = "A", .sMessage = "朝礼"})
+        SchefuleList.Add(New SCH With {.sTIME = sNow, .sWeek = Chr(Asc("B") + Now.DayOfWeek), .sMessage = "会議"})
+        Using frm As New frmMain
+            frm.GetType().GetMethod("OsiraseTimer_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {Nothing, EventArgs.Empty})
+        End Using
+        Assert.Equal({"朝礼", "会議"}, gMailData)
+        Dim balloon = Application.OpenForms.OfType(Of frmBalloon).Single()
+        Assert.Equal("おしらせタイマー", balloon.Biko)
+        balloon.Close()
+    End Sub
+
     <Fact>
     Public Sub VersionComparison()
         Using frm As New frmMain
