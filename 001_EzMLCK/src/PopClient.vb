@@ -568,10 +568,10 @@ Public Class PopClient
                             Continue For
                         End If
                         s1 = s1.TrimStart(New Char() {"+", "O", "K", " "})
-                        s1 = s1.TrimEnd(New Char() {"."})
+                        s1 = Regex.Replace(s1, "\r\n\.\r\n$", vbCrLf)   '終わりの "." の行を除く
                     Else
                         s1 = s1.TrimStart(New Char() {"+", "O", "K", " "})
-                        s1 = s1.TrimEnd(New Char() {"."})
+                        s1 = Regex.Replace(s1, "\r\n\.\r\n$", vbCrLf)   '終わりの "." の行を除く
                     End If
                     ' ヘッダを解析する
                     Dim mail1 = New Mail(s1)

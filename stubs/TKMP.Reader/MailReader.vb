@@ -93,7 +93,17 @@ Namespace TKMP.Reader
         ''' 添付でない最初のテキストパートの文字列（マルチパートは中を先頭から探す）。無ければ ""
         ''' </summary>
         Friend Shared Function TextOf(ByVal ent As MimeEntity) As String
-            If TypeOf ent Is TextPart AndAlso Not ent.IsAttachment Then Return CType(ent, TextPart).Text
+            If TypeOf ent Is TextPart AndAlso Not ent.IsAttachment Then
+                Dim tp As TextPart = CType(ent, TextPart)
+                'frmMailRead は IMAP4 で受けた ISO-2022-JP のメールを Shift_JIS で書くので、8bit の文字があれば Shift_JIS で読む
+                If String.Equals(tp.ContentType.Charset, "iso-2022-jp", StringComparison.OrdinalIgnoreCase) Then
+                    Using ms As New System.IO.MemoryStream
+                        tp.Content.DecodeTo(ms)
+                        If ms.ToArray().Any(Function(b) b >= &H80) Then Return tp.GetText("shift_jis")
+                    End Using
+                End If
+                Return tp.Text
+            End If
             If TypeOf ent Is Multipart Then
                 For Each child As MimeEntity In CType(ent, Multipart)
                     Dim str_Rtn As String = TextOf(child)

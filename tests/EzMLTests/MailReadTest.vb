@@ -2,7 +2,7 @@ Imports System.IO
 
 ''' <summary>
 ''' 簡易メールソフト（frmMailRead）。テスト用メールサーバー（tests/mailserver/start.sh）が動いていること。
-''' メールは mail/ のテキスト・HTML・添付ファイル付きの３通
+''' メールは mail/ のテキスト（ISO-2022-JP）・HTML・添付ファイル付きの３通
 ''' </summary>
 Public Class MailReadTest
 
@@ -52,15 +52,26 @@ Public Class MailReadTest
         Return frm.RichTextBox.Text
     End Function
 
-    '一覧に並び、選ぶと本文が復号されて出る
+    '一覧に並び、選ぶと本文が復号されて出る（POP3 の終わりの "." の行は出ない）
     <Fact>
     Public Sub Read_ListAndBody()
         Setting("mr_list", 1110)
         Using frm As frmMailRead = Open_Read()
             Assert.Equal({"HTMLのメール", "テキストのメール", "添付ファイル付き"}, Subjects(frm))
-            Assert.Equal("こんにちは。テキストの本文です。", Select_Mail(frm, "テキストのメール"))
+            Assert.Equal("こんにちは。テキストの本文です。", Select_Mail(frm, "テキストのメール").TrimEnd())
             Assert.Equal("<html><body><b>HTMLの本文</b></body></html>", Select_Mail(frm, "HTMLのメール"))
             Assert.Equal("添付ファイルを送ります。", Select_Mail(frm, "添付ファイル付き"))
+            frm.Close()
+        End Using
+    End Sub
+
+    'IMAP4 で受けた ISO-2022-JP のメールも本文が読める
+    <Fact>
+    Public Sub Read_Imap4Iso2022jp()
+        Setting("mr_imap", 1143)
+        IMAP(1) = 1
+        Using frm As frmMailRead = Open_Read()
+            Assert.Equal("こんにちは。テキストの本文です。", Select_Mail(frm, "テキストのメール").TrimEnd())
             frm.Close()
         End Using
     End Sub
