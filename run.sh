@@ -12,9 +12,10 @@ shift
 dotnet build "$PROJ" -nologo -v q
 cd "$(dirname "$PROJ")/bin/Debug"
 export MONO_IOMAP=all
-# Windows には必ずあるデスクトップとアンインストール情報のキーを用意する。
+# Windows には必ずあるデスクトップとアンインストール情報のキー、ログファイル出力のフォルダ
+# (clsDebugLog の C:\EzMailCheckerLog\ は Mono ではこのフォルダの下の C:/EzMailCheckerLog) を用意する。
 # 一時フォルダにコピーされた Setup.exe (/r) には .config がないので、代役の DLL を先に読ませる
-mkdir -p "$HOME/Desktop" "${MONO_REGISTRY_PATH:=$HOME/.mono/registry}/LocalMachine/software/microsoft/windows/currentversion/uninstall"
+mkdir -p "$HOME/Desktop" "C:/EzMailCheckerLog" "${MONO_REGISTRY_PATH:=$HOME/.mono/registry}/LocalMachine/software/microsoft/windows/currentversion/uninstall"
 export MONO_REGISTRY_PATH LD_PRELOAD=$PWD/libwin32stub.so
 if [ -n "${DISPLAY:-}" ]; then
   exec mono "$EXE" "$@"

@@ -476,7 +476,7 @@ Partial Public Class frmSetting
             If File.Exists(gAppData_Path & "EzML.ini") Then
                 ' Each file becomes a section headed by the 30-character marker plus its file
                 ' name. btnLoad_Click splits on that marker, so both must stay identical.
-                strArray.Add("-=-=-=-=-=-=-=-=-=-=-=-=-=-=-=EzML.Ini")
+                strArray.Add("-=-=-=-=-=-=-=-=-=-=-=-=-=-=-=EzML.ini")
                 Dim st1 As String
                 Dim sr As New StreamReader(gAppData_Path & "EzML.ini", System.Text.Encoding.GetEncoding("shift_jis"))
                 While sr.Peek() > -1

@@ -87,4 +87,37 @@ Public Class SettingTest
         Assert.Equal("朝礼です", SchefuleList(0).sMessage)
     End Sub
 
+    '設定をファイルに保存し、変えた後でそのファイルを読み込むと保存した値に戻る
+    <Fact>
+    Public Sub SettingFile_Save_And_Load()
+        Dim sFile As String = Path.Combine(Path.GetTempPath(), "ezml-" & Guid.NewGuid.ToString("N") & ".ezml")
+        'ファイルの選択画面にファイル名を入れて決める
+        Dim choose As Action(Of Form) = Sub(f)
+                                            Dim cbo As ComboBox = All_Controls(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.Text.EndsWith(".ezml"))
+                                            If cbo Is Nothing Then Exit Sub
+                                            cbo.Text = sFile
+                                            CType(f.AcceptButton, Button).PerformClick()
+                                        End Sub
+        Using drv As New FormDriver(choose)
+            Using frm As frmSetting = Open()
+                frm.cboFontSize.SelectedIndex = frm.cboFontSize.Items.IndexOf(12)
+                Run(frm, "btnSave_Click")
+                frm.cboFontSize.SelectedIndex = frm.cboFontSize.Items.IndexOf(10)
+                Run(frm, "btnOK_Click")
+            End Using
+            Assert.Equal(10, FontSize)
+            Using frm As New frmSetting
+                frm.Show()
+                Run(frm, "btnLoad_Click")
+                Assert.Equal("12", frm.cboFontSize.Text)
+            End Using
+        End Using
+        Assert.Equal(12, FontSize)
+        Assert.Equal({"EzML.ini"}, Directory.GetFiles(gAppData_Path).Select(Function(s) Path.GetFileName(s)).Where(Function(s) s.ToUpper = "EZML.INI"))
+    End Sub
+
+    Private Shared Function All_Controls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All_Controls(x)))
+    End Function
+
 End Class
