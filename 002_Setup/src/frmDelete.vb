@@ -17,7 +17,7 @@ Public Class frmDelete
             Exit Sub
         End If
 
-        'インストール先はアンインストール情報の UninstallString（""<インストール先>Setup.exe" /x）から取り出す。
+        'インストール先はアンインストール情報の UninstallString（"<インストール先>Setup.exe" /x）から取り出す。
         '/r ではテンポラリフォルダから起動されるため、実行ファイルのパスは使えない。無いときは実行ファイルのパス
         Install_Path = ApplicationExe_Path
         Dim setupReg As RegistryKey = Registry.LocalMachine.OpenSubKey(szUninstallKey & gUninstallKey)

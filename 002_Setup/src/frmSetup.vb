@@ -81,7 +81,7 @@ Public Class frmSetup
             setupReg.SetValue("DisplayVersion", gVersion)
             ' With /x, Main opens the uninstall form directly, without the copy to the temp folder
             ' that /r does.
-            setupReg.SetValue("UninstallString", Chr(34) + Chr(34) + Install_Path & "Setup.exe" + Chr(34) + " /x")
+            setupReg.SetValue("UninstallString", Chr(34) + Install_Path & "Setup.exe" + Chr(34) + " /x")
             setupReg.SetValue("NoModify", 1)
             setupReg.SetValue("NoRepair", 1)
             setupReg.Close()

@@ -84,10 +84,14 @@ Module modCommon
                     '*******************************************************************
                 End Try
 
-                'テンポラリフォルダから再度起動する
-                If Shell(Temp_Path & "Setup.exe /x", AppWinStyle.NormalFocus) < 32 Then
+                'テンポラリフォルダから再度起動する（パスに空白があっても起動できるように " で囲む）
+                Try
+                    If Shell(Chr(34) & Temp_Path & "Setup.exe" & Chr(34) & " /x", AppWinStyle.NormalFocus) < 32 Then
+                        DspMsg("アンインストール用プログラムの起動に失敗しました。手動で削除してください。", "E") 'Err:31
+                    End If
+                Catch ex As Exception
                     DspMsg("アンインストール用プログラムの起動に失敗しました。手動で削除してください。", "E") 'Err:31
-                End If
+                End Try
             Case "/x"
                 'メインウィンドウは表示しない(Me.Visible = False)
                 'フォームを表示するには、通常の方法とは異なり Application.Run を使用する必要があります。

@@ -51,7 +51,7 @@ Public Class SetupTest
         Assert.True(File.Exists(Path.Combine(work, "home/Desktop/Ez-MailChecker.lnk")))
         Assert.True(File.Exists(Path.Combine(work, "Ez-MailChecker.lnk")))    'スタートアップ（Mono ではカレント）
         Assert.Equal(gGroup.Count, Directory.GetFiles(Path.Combine(work, "Ez-MailChecker")).Length) 'スタートメニュー
-        Assert.Contains(dest & "\Setup.exe", File.ReadAllText(Path.Combine(uninstallKey, gUninstallKey.ToLower(), "values.xml")))
+        Assert.Contains(">&quot;" & dest & "\Setup.exe&quot; /x<", File.ReadAllText(Path.Combine(uninstallKey, gUninstallKey.ToLower(), "values.xml")))
     End Sub
 
     <Fact>
