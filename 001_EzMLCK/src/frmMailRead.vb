@@ -41,7 +41,11 @@ Public Class frmMailRead
     Private Sub frmMailRead_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         SaveSize()
 
-        System.IO.Directory.Delete(modCommon.gTempPath & "EzML_MailData\", True)
+        Try
+            System.IO.Directory.Delete(modCommon.gTempPath & "EzML_MailData\", True)
+        Catch ex As Exception
+            '開いたままの添付ファイルがあって消せなくても閉じる
+        End Try
         RichTextBox.Text = ""
 
         regkey.DeleteValue(process_name)
@@ -114,6 +118,8 @@ Public Class frmMailRead
 
 
         MailCount = 0
+        MailContentType.Clear()
+        MailMessageID.Clear()
 
         '一旦消しておく
         modCommon.DebugLog.Clear()
@@ -314,7 +320,7 @@ Next_i:
             Next
 
         Catch ex As Exception
-
+            modCommon.DspMsg(ex.Message, "E")
         Finally
 
             If OriginalKidoku = 1 Then
@@ -683,6 +689,8 @@ NextIT:
             userDataFolder:=newUserDataPath)
 
             Await Me.WebViewBrowser.EnsureCoreWebView2Async(webViewEnv)
+            '受信したメールの HTML のスクリプトは動かさない
+            Me.WebViewBrowser.CoreWebView2.Settings.IsScriptEnabled = False
             blnBrowser = True
         Catch ex As Exception
             blnBrowser = False

@@ -19,7 +19,7 @@ Public Class MailReadTest
     Private Shared Sub Setting(ByVal sUser As String, ByVal iPort As Integer)
         Sh("adduser.sh", sUser, "pw")
         If Directory.Exists(MailRun & "/mail/" & sUser) Then Directory.Delete(MailRun & "/mail/" & sUser, True)
-        For Each f As String In Directory.GetFiles(Path.Combine(Here, "../../mail/"), "*.eml")
+        For Each f As String In Directory.GetFiles(Path.Combine(Here, "../../mail/"), "*.eml").OrderBy(Function(s) s, StringComparer.Ordinal)
             Sh("putmail.sh", sUser, f)
         Next
         gAppData_Path = Path.Combine(Path.GetTempPath(), "ezml_read_" & Guid.NewGuid.ToString("N")) & Path.DirectorySeparatorChar
@@ -100,7 +100,7 @@ Public Class MailReadTest
         DB_Close()
     End Sub
 
-    'チェックしたメールを「はい」で削除するとサーバーから消えて、読み直した一覧からも消える
+    'チェックしたメールを「はい」で削除するとサーバーから消えて、読み直した一覧からも消える（残りのメールを選ぶとその本文）
     <Fact>
     Public Sub Delete_RemovesFromServer()
         Setting("mr_delete", 1110)
@@ -114,6 +114,7 @@ Public Class MailReadTest
             Item(frm, "HTMLのメール").Checked = True
             frm.btnDelete.PerformClick()
             Assert.Equal({"テキストのメール", "添付ファイル付き"}, Subjects(frm))
+            Assert.Equal("こんにちは。テキストの本文です。", Select_Mail(frm, "テキストのメール").TrimEnd())
             frm.Close()
         End Using
         Assert.Equal(2, Directory.GetFiles(MailRun & "/mail/mr_delete/Maildir/cur").Length)
