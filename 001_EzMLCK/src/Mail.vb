@@ -91,9 +91,9 @@ Public Class MailMultipart
         ' Throws FormatException if the body is not valid Base64. FileMode.Create overwrites
         ' an existing file.
         Dim bFile As Byte() = System.Convert.FromBase64String(strBase64)
-        Dim fs As New System.IO.FileStream(FileName, System.IO.FileMode.Create, System.IO.FileAccess.Write)
-        fs.Write(bFile, 0, bFile.Length)
-        fs.Close()
+        Using fs As New System.IO.FileStream(FileName, System.IO.FileMode.Create, System.IO.FileAccess.Write)
+            fs.Write(bFile, 0, bFile.Length)
+        End Using
     End Sub
 End Class
 

@@ -184,15 +184,12 @@ Public Class PopClient
                         DebugLog.Add("IMAP_S2:TAGN LOGIN [ユーザー][パスワード]")
                         s1 = StreamWriteAndRead(s2 & vbCrLf, "ISO-2022-JP")
                         DebugLog.Add("IMAP_R2:" & s1)
-                        ' A reply beginning with "*" counts as success without looking for the
-                        ' tagged OK.
-                        If s1.StartsWith("*") = False Then
-                            If InStr(UCase(s1), "TAGN OK") = 0 Then
-                                DebugLog.Add("IMAP_E2:" & s1 & "[ユーザー][パスワード]")
-                                ErrMsg = "IMAP_E2:" & s1
-                                If iRetry = 1 Then
-                                    ErrMsg = ErrMsg & vbCrLf & "【ユーザー名またはパスワードが間違っている可能性があります】"
-                                End If
+                        ' 先に "*" の行が来ても、タグ付きの OK が無ければ失敗
+                        If InStr(UCase(s1), "TAGN OK") = 0 Then
+                            DebugLog.Add("IMAP_E2:" & s1 & "[ユーザー][パスワード]")
+                            ErrMsg = "IMAP_E2:" & s1
+                            If iRetry = 1 Then
+                                ErrMsg = ErrMsg & vbCrLf & "【ユーザー名またはパスワードが間違っている可能性があります】"
                             End If
                         End If
                 End Select
@@ -411,7 +408,8 @@ Public Class PopClient
                                 Exit For
                             End If
                         Next
-                        lst.Add(CInt(a))
+                        ' サイズの無い行（"* 4 EXISTS" など）は GetList の空の UID と並びを合わせて 0
+                        lst.Add(CInt(Val(a)))
                     End If
                 Next
                 DebugLog.Add("メールサーバーに" & lst.Count & "件有り")
@@ -669,6 +667,7 @@ Public Class PopClient
                     End If
             End Select
         Catch ex As Exception
+            ErrMsg = ex.Message
         Finally
         End Try
     End Sub
@@ -696,6 +695,7 @@ Public Class PopClient
                     Next
             End Select
         Catch ex As Exception
+            ErrMsg = ex.Message
         Finally
         End Try
     End Sub

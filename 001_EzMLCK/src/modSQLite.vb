@@ -168,7 +168,8 @@ Module modSQLite
     Public Sub Write_MessageeID(ByVal sMessageID As String)
 
         If System.IO.File.Exists(System.IO.Path.Combine(gAppData_Path, "EZML.db")) = False Then Exit Sub
-        ' Needs an open connection. A failed insert is rolled back and not raised to the caller.
+        ' Needs an open connection. A failed insert is rolled back and logged, not raised to the
+        ' caller.
         If SQLite.State = ConnectionState.Closed Then Exit Sub
 
         Dim sSQL As String = ""
@@ -198,7 +199,7 @@ Module modSQLite
                     sqlTran.Commit()
 
                 Catch ex As Exception
-
+                    DebugLog.Add("[ERR]:3:" & ex.Message)
                     sqlTran.Rollback()
 
                 Finally
@@ -208,7 +209,7 @@ Module modSQLite
             End Using
 
         Catch ex As Exception
-
+            DebugLog.Add("[ERR]:4:" & ex.Message)
         End Try
 
     End Sub
