@@ -342,6 +342,7 @@ Partial Public Class frmSetting
         If PortFG Then Exit Sub
 
         If Array_CheckBox("chkSSL_" & i.ToString).Checked Then
+            Array_Panel("pnlTLS_" & i.ToString).Visible = True
             If Array_RadioButton("rbtPop3_" & i.ToString).Checked Then
                 If Array_TextBox("txtPort_" & i.ToString).Text = "110" Then
                     Array_TextBox("txtPort_" & i.ToString).Text = "995"
@@ -356,7 +357,6 @@ Partial Public Class frmSetting
                     Exit Sub
                 End If
             End If
-            Array_Panel("pnlTLS_" & i.ToString).Visible = True
         Else
             If Array_RadioButton("rbtPop3_" & i.ToString).Checked Then Array_TextBox("txtPort_" & i.ToString).Text = "110"
             If Array_RadioButton("rbtIMAP4_" & i.ToString).Checked Then Array_TextBox("txtPort_" & i.ToString).Text = "143"
