@@ -7,9 +7,10 @@
  *                キー削除、キー NULL でセクション削除、セクション・キーは大小文字を区別しない)。
  *                ディスク上は Shift_JIS (CP932)、Mono が渡す文字列は UTF-8 なので iconv で変換する。
  *                ファイル名の \ は / として開く (MONO_IOMAP は C の fopen には効かないため)。
- *  shell32.dll   SHGetFileInfo (frmMailSoft) : 空白の 32x32 アイコンを返す。Mono の HICON は
- *                libgdiplus の画像ポインタなので、libgdiplus で作る。
- *  user32.dll    SetWindowPos : 何もせず 1 を返す。
+ *  shell32.dll   SHGetFileInfo (frmMailSoft) : 呼ぶたびに空白の 32x32 アイコンを作って返す。
+ *                Mono の HICON は libgdiplus の画像ポインタなので、libgdiplus で作る。
+ *  user32.dll    DestroyIcon : そのアイコンを libgdiplus で捨てる。
+ *                SetWindowPos : 何もせず 1 を返す。
  *  winmm.dll     mciSendString : 音は鳴らさず 0 (成功) を返す。
  *  AquesTalkDa.dll AquesTalkDa_PlaySync (音声合成) : 何もせず 0 を返す。
  */
@@ -203,22 +204,28 @@ typedef struct {
 
 void *SHGetFileInfo(const char *path, int attr, SHFILEINFO *psfi, int cb, int flags)
 {
-    static void *icon;
-    if (!icon) {
-        void *gdip = dlopen("libgdiplus.so.0", RTLD_LAZY), *bmp = NULL;
-        int (*scan0)(int, int, int, int, void *, void **);
-        int (*hicon)(void *, void **);
-        int (*dispose)(void *);
-        if (!gdip) return NULL;
-        scan0 = (int (*)(int, int, int, int, void *, void **))dlsym(gdip, "GdipCreateBitmapFromScan0");
-        hicon = (int (*)(void *, void **))dlsym(gdip, "GdipCreateHICONFromBitmap");
-        dispose = (int (*)(void *))dlsym(gdip, "GdipDisposeImage");
-        if (scan0(32, 32, 0, 0x26200A /* PixelFormat32bppARGB */, NULL, &bmp) != 0) return NULL;
-        hicon(bmp, &icon);
-        dispose(bmp);
-    }
+    void *gdip = dlopen("libgdiplus.so.0", RTLD_LAZY), *bmp = NULL, *icon = NULL;
+    int (*scan0)(int, int, int, int, void *, void **);
+    int (*hicon)(void *, void **);
+    int (*dispose)(void *);
+    if (!gdip) return NULL;
+    scan0 = (int (*)(int, int, int, int, void *, void **))dlsym(gdip, "GdipCreateBitmapFromScan0");
+    hicon = (int (*)(void *, void **))dlsym(gdip, "GdipCreateHICONFromBitmap");
+    dispose = (int (*)(void *))dlsym(gdip, "GdipDisposeImage");
+    if (scan0(32, 32, 0, 0x26200A /* PixelFormat32bppARGB */, NULL, &bmp) != 0) return NULL;
+    hicon(bmp, &icon);
+    dispose(bmp);
     if (psfi) psfi->hIcon = icon;
     return icon;
+}
+
+int DestroyIcon(void *icon)
+{
+    void *gdip = dlopen("libgdiplus.so.0", RTLD_LAZY);
+    int (*dispose)(void *);
+    if (!gdip || !icon) return 0;
+    dispose = (int (*)(void *))dlsym(gdip, "GdipDisposeImage");
+    return dispose(icon) == 0;
 }
 
 int SetWindowPos(void *hWnd, void *after, int x, int y, int cx, int cy, int flags)

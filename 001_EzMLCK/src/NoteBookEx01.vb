@@ -42,6 +42,8 @@ Public Class NoteBookEx01
         Dim NewPanels() As Windows.Forms.Panel
         Dim AddIndex As Integer = 0
         If (Me.m_UIPanels Is Nothing) Then Exit Sub
+        '前に設定したパネルや、もう除いたパネルなら何もしない
+        If Array.IndexOf(Me.m_UIPanels, source) < 0 Then Exit Sub
 
         ' The new array is one element shorter, so exactly one entry must be the disposed sender.
         ' With a single panel, ReDim(-1) gives an empty array, which becomes Nothing below.
@@ -125,9 +127,9 @@ Public Class NoteBookEx01
         End Get
         Set(ByVal value As Integer)
             If Me.m_UIPanels Is Nothing Then Exit Property
-            ' An index at or above the page count keeps the current page; e.g. with 3 pages, 5
-            ' reselects the current index.
-            If value >= Me.m_UIPanels.Length Then value = Me.m_ActiveUIIndex
+            ' An index outside the pages keeps the current page; e.g. with 3 pages, 5 reselects the
+            ' current index. A current index left from a longer page list becomes the last page.
+            If value < 0 OrElse value >= Me.m_UIPanels.Length Then value = Math.Min(Me.m_ActiveUIIndex, Me.m_UIPanels.Length - 1)
 
             Me.m_ActiveUI = Me.m_UIPanels(value)
             ' All pages fill the same area, so z-order decides which one shows.

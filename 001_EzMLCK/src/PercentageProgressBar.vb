@@ -21,9 +21,10 @@ Public Class PercentageProgressBar
         MyBase.WndProc(m)
         '後から描画する
         If m.Msg = WM_PAINT Then
-            ' E.g. Value 30, Minimum 0 and Maximum 120 give 0.25, drawn as "25%".
-            Dim pa As Double = CDbl(Value - Minimum) / _
-                CDbl(Maximum - Minimum)
+            ' E.g. Value 30, Minimum 0 and Maximum 120 give 0.25, drawn as "25%". Maximum equal to
+            ' Minimum gives 0%.
+            Dim pa As Double = If(Maximum = Minimum, 0, CDbl(Value - Minimum) / _
+                CDbl(Maximum - Minimum))
 
             Dim s As String = String.Format("{0}%", CInt(pa * 100.0))
 

@@ -62,6 +62,10 @@ Public Class StartMenu
         e.Graphics.RotateTransform(-90)
         e.Graphics.DrawString("Ez-MailChecker", sysFontApp, Brushes.White, -1 * Me.Height + 6, 2)
         sysFontApp.Dispose()
+        XsysBrushR.Dispose()
+        XsysBlushR.Dispose()
+        msysBrush.Dispose()
+        sysPen.Dispose()
     End Sub
 End Class
 
@@ -101,6 +105,8 @@ Public Class StartMenuRendere
                                     TextFormatFlags.Default)
             End If
         End If
+        sysFontMain.Dispose()
+        sysFontSub.Dispose()
     End Sub
 
     ''' <summary>
@@ -121,6 +127,8 @@ Public Class StartMenuRendere
             Dim sysPen As New Pen(Color.DodgerBlue, 1)
             g.DrawRectangle(sysPen, sysRectangle)
             g.FillRectangle(Brushes.DodgerBlue, sysRectangle)
+            sysPen.Dispose()
+            sysGraphics.Dispose()
         Else
             MyBase.OnRenderMenuItemBackground(e)
         End If

@@ -433,6 +433,7 @@ Public Class StartMenuRenderer
 
                 Finally
                     g.Clip = prevClip
+                    prevClip.Dispose()
                 End Try
             End If
 

@@ -14,6 +14,7 @@ Public Class frmMailSoft
     End Structure
 
     Private Declare Function SHGetFileInfo Lib "shell32.dll" Alias "SHGetFileInfo" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
     Private Const SHGFI_ICON As Integer = &H100
     Private Const SHGFI_LARGEICON As Integer = &H0
     Private Const SHGFI_SMALLICON As Integer = &H1
@@ -70,6 +71,9 @@ Public Class frmMailSoft
             e.Graphics.DrawIcon(icon, New Rectangle(e.Bounds.X, e.Bounds.Y, 32, 32))
             e.Graphics.DrawString(Me.lstMailSoft.Items(e.Index), e.Font, fonBrush, New RectangleF(e.Bounds.X + 32, e.Bounds.Y + 2, e.Bounds.Width, e.Bounds.Height))
             e.DrawFocusRectangle()
+            'SHGetFileInfo が作ったアイコンとブラシを解放する
+            DestroyIcon(psfi.hIcon)
+            fonBrush.Dispose()
         End If
     End Sub
 End Class
