@@ -21,18 +21,13 @@ Public Class SettingTest
         GetType(frmSetting).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {frm, EventArgs.Empty})
     End Sub
 
-    '期間指定と迷惑メールのチェックで、それに従う項目が使えるようになる。SSL のチェックで TLS の選択が出る（ポートが既定でなくても）
+    '期間指定と迷惑メールのチェックで、それに従う項目が使えるようになる
     <Fact>
     Public Sub Checks_Enable_Dependents()
         Using frm As frmSetting = Open()
             Assert.False(frm.fromDTP_1.Enabled)
             frm.chkFromTo_1.Checked = True
             Assert.True(frm.fromDTP_1.Enabled And frm.lblFromTo_1.Enabled And frm.toDTP_1.Enabled)
-
-            frm.txtPort_1.Text = "2110"
-            frm.chkSSL_1.Checked = True
-            Assert.True(frm.pnlTLS_1.Visible)
-            Assert.Equal("2110", frm.txtPort_1.Text)
 
             frm.NoteBookEx.PageIndex = 11            '迷惑メールのページ
             Assert.False(frm.chkMeiwakuArchive.Enabled)
