@@ -127,35 +127,7 @@ Module modCommon
     Private Declare Function AquesTalkDa_PlaySync Lib "AquesTalkDa.dll" (ByVal koe As String, ByVal iSpeed As Integer) As Integer
 
     Public Sub DspMsg(msg As String, SetIcon As String, ParamArray ReplaceMessage() As String)
-        Dim Title As String = ""
-        Dim Icon As MessageBoxIcon
-        Dim oldCurs As Cursor
-
-        Select Case SetIcon
-            Case "W"
-                Icon = MessageBoxIcon.Exclamation
-                Title = "警告"
-            Case "E"
-                Icon = MessageBoxIcon.Error
-                Title = "エラー"
-            Case "I"
-                Icon = MessageBoxIcon.Information
-                Title = "情報"
-            Case "Q"
-                Icon = MessageBoxIcon.Question
-                Title = "問い合わせ"
-            Case Else
-                Icon = MessageBoxIcon.None
-                Title = ""
-        End Select
-        If ReplaceMessage.Length > 0 Then
-            msg = String.Format(msg, ReplaceMessage)
-        End If
-
-        oldCurs = Cursor.Current
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        MessageBox.Show(msg, Title, MessageBoxButtons.OK, Icon)
-        System.Windows.Forms.Cursor.Current = oldCurs
+        DspMsgRet(msg, MessageBoxButtons.OK, SetIcon, ReplaceMessage)
     End Sub
     Public Function DspMsgRet(msg As String, msgtype As MessageBoxButtons, SetIcon As String, ParamArray ReplaceMessage() As String) As DialogResult
         Dim Title As String = ""
