@@ -92,9 +92,11 @@ Public Class NoteBookEx01
             Return Me.m_UIPanels
         End Get
         Set(ByVal value As System.Windows.Forms.Panel())
-            ' Nothing is ignored and the current pages stay; an empty array clears the page list.
+            ' Nothing is ignored and the current pages stay; an empty array clears the page list
+            ' and removes the pages from Controls.
             If value Is Nothing Then Exit Property
             If value.Length <= 0 Then
+                Me.Controls.Clear()
                 Me.m_UIPanels = Nothing
                 Exit Property
             End If

@@ -767,6 +767,8 @@ Public Class PopClient
             ' 非同期では上手くいかない ResettableManualResetEventの組み方が下手なのだと思う
             Stream.ReadTimeout = 100000
             Dim resSize = Stream.Read(resBytes, 0, resBytes.Length)
+            ' 切断されると0が返ってくるので、待ち続けずにエラーにする
+            If resSize = 0 Then Throw New Exception("Read Error.")
             ' DoEvents keeps the Windows Forms UI pumping between the blocking reads.
             System.Windows.Forms.Application.DoEvents()
             ' Replies are decoded as ASCII, so bytes above 127 do not survive here, unlike
@@ -819,6 +821,8 @@ Public Class PopClient
         Dim s As String = ""
         Dim resBytes = New Byte() {}
         Dim resSize As Integer
+        '分かれて届いたバイト列をまとめて変換する（JISのエスケープや2バイト文字の途中で切れることがある）
+        Dim resAll As New System.IO.MemoryStream()
         Dim timeout = Now.AddSeconds(10)
         Do
 
@@ -836,7 +840,8 @@ Public Class PopClient
             ' Closedの場合は0が返ってくる
             If 0 < resSize Then
                 ReDim Preserve resBytes(resSize - 1)
-                s += System.Text.Encoding.GetEncoding(cst).GetString(resBytes)
+                resAll.Write(resBytes, 0, resSize)
+                s = System.Text.Encoding.GetEncoding(cst).GetString(resAll.ToArray())
             Else
                 ' A zero-byte read means the peer closed the connection, which is raised as an
                 ' exception instead of looping.

@@ -258,12 +258,13 @@ Public Class frmMailRead
 
                         '添付ファイル読込"tmpFili"
                         If tmpFili.FileCount > 0 Then
-                            Try
-                                For Each attachFile As TKMP.Reader.File In tmpFili.FileCollection
+                            '保存できないファイルがあっても、残りの添付ファイルは保存する
+                            For Each attachFile As TKMP.Reader.File In tmpFili.FileCollection
+                                Try
                                     attachFile.FileSave(gTempPath & "EzML_MailData\Archive\" & MailFileName & "\")
-                                Next
-                            Catch ex As Exception
-                            End Try
+                                Catch ex As Exception
+                                End Try
+                            Next
                         End If
 
                         Dim strBody As String = ""

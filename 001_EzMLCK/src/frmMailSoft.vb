@@ -62,18 +62,17 @@ Public Class frmMailSoft
         ' 32x32 to fill the 32-pixel item height.
         Dim hSuccess As IntPtr = SHGetFileInfo(gMailSoftPath(e.Index), 0, psfi, Marshal.SizeOf(psfi), SHGFI_ICON)
 
-        ' A zero result means no icon was returned, and the row is then left undrawn, its name
-        ' included.
+        ' A zero result means no icon was returned; the row is then drawn with its name only.
+        Dim fonBrush As System.Drawing.Brush = New System.Drawing.SolidBrush(lstMailSoft.ForeColor)
+        e.DrawBackground()
         If Not hSuccess.Equals(IntPtr.Zero) Then
-            Dim fonBrush As System.Drawing.Brush = New System.Drawing.SolidBrush(lstMailSoft.ForeColor)
             Dim icon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(psfi.hIcon)
-            e.DrawBackground()
             e.Graphics.DrawIcon(icon, New Rectangle(e.Bounds.X, e.Bounds.Y, 32, 32))
-            e.Graphics.DrawString(Me.lstMailSoft.Items(e.Index), e.Font, fonBrush, New RectangleF(e.Bounds.X + 32, e.Bounds.Y + 2, e.Bounds.Width, e.Bounds.Height))
-            e.DrawFocusRectangle()
-            'SHGetFileInfo が作ったアイコンとブラシを解放する
+            'SHGetFileInfo が作ったアイコンを解放する
             DestroyIcon(psfi.hIcon)
-            fonBrush.Dispose()
         End If
+        e.Graphics.DrawString(Me.lstMailSoft.Items(e.Index), e.Font, fonBrush, New RectangleF(e.Bounds.X + 32, e.Bounds.Y + 2, e.Bounds.Width, e.Bounds.Height))
+        e.DrawFocusRectangle()
+        fonBrush.Dispose()
     End Sub
 End Class
