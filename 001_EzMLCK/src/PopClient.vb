@@ -840,7 +840,7 @@ Public Class PopClient
             ' Closedの場合は0が返ってくる
             If 0 < resSize Then
                 ReDim Preserve resBytes(resSize - 1)
-                resAll.Write(resBytes, 0, resSize)
+                resAll.Write(resBytes, 0, resBytes.Length)
                 s = System.Text.Encoding.GetEncoding(cst).GetString(resAll.ToArray())
             Else
                 ' A zero-byte read means the peer closed the connection, which is raised as an

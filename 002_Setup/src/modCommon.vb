@@ -85,13 +85,15 @@ Module modCommon
                 End Try
 
                 'テンポラリフォルダから再度起動する（パスに空白があっても起動できるように " で囲む）
+                '起動できずに例外になった時も、戻り値 0 として同じメッセージを出す
+                Dim iShell As Integer = 0
                 Try
-                    If Shell(Chr(34) & Temp_Path & "Setup.exe" & Chr(34) & " /x", AppWinStyle.NormalFocus) < 32 Then
-                        DspMsg("アンインストール用プログラムの起動に失敗しました。手動で削除してください。", "E") 'Err:31
-                    End If
+                    iShell = Shell(Chr(34) & Temp_Path & "Setup.exe" & Chr(34) & " /x", AppWinStyle.NormalFocus)
                 Catch ex As Exception
-                    DspMsg("アンインストール用プログラムの起動に失敗しました。手動で削除してください。", "E") 'Err:31
                 End Try
+                If iShell < 32 Then
+                    DspMsg("アンインストール用プログラムの起動に失敗しました。手動で削除してください。", "E") 'Err:31
+                End If
             Case "/x"
                 'メインウィンドウは表示しない(Me.Visible = False)
                 'フォームを表示するには、通常の方法とは異なり Application.Run を使用する必要があります。
