@@ -7,7 +7,7 @@ Module modCommon
     Public Install_Path As String = ""
     Public Temp_Path As String = ""
     Public gFileCopy As New List(Of String)    'ファイルコピーリスト
-    Public gGroup As New List(Of String)       'ファイルコピーリスト
+    Public gGroup As New List(Of String)       'スタートメニュー登録リスト
     Public gUninstallKey As String = ""        'アンインストール用キー
     Public gOpenFile As String = ""            'OpenFile（メイン実行ファイル）
     Public gVersion As String = ""             'バージョン番号
@@ -40,10 +40,9 @@ Module modCommon
                 'フォームを表示するには、通常の方法とは異なり Application.Run を使用する必要があります。
                 'Me.Visible = True のみでフォームを表示しようとしても、アプリケーションのウィンドウは
                 'まったく表示されません。
-                Dim frm As New Form
                 ' frmSetup here is the default form instance. Finally disposes it only if
                 ' Application.Run has not already done so.
-                frm = frmSetup
+                Dim frm As Form = frmSetup
                 Try
                     Application.Run(frm)
                 Finally
@@ -101,8 +100,7 @@ Module modCommon
                 'まったく表示されません。
 
                 'アンインストール処理を行う
-                Dim frmDel As New Form
-                frmDel = frmDelete
+                Dim frmDel As Form = frmDelete
                 Try
                     Application.Run(frmDel)
                 Finally
@@ -132,28 +130,28 @@ Module modCommon
         ' This is late-bound COM, which needs Option Strict Off. CreateShortcut only builds the
         ' object, and the .lnk file is written by Save.
         Dim WshShell As Object = CreateObject("WScript.Shell")
-        Dim newshortcutfilename As Object
+        Dim newShortcut As Object
         Dim retVal As Boolean = True
-        newshortcutfilename = WshShell.CreateShortcut(ShortCutFile)
+        newShortcut = WshShell.CreateShortcut(ShortCutFile)
         Try
-            newshortcutfilename.Description = ShortCutName
-            newshortcutfilename.TargetPath = ExecuteFile
-            newshortcutfilename.Arguments = ""
-            newshortcutfilename.IconLocation = ExecuteFile & ",0" 'アイコン
+            newShortcut.Description = ShortCutName
+            newShortcut.TargetPath = ExecuteFile
+            newShortcut.Arguments = ""
+            newShortcut.IconLocation = ExecuteFile & ",0" 'アイコン
             ' Entries whose target is Setup.exe get an empty working directory. All others start
             ' in the install folder.
             If UCase(ExecuteName) = "SETUP.EXE" Then
-                newshortcutfilename.WorkingDirectory = ""
+                newShortcut.WorkingDirectory = ""
             Else
-                newshortcutfilename.WorkingDirectory = Install_Path
+                newShortcut.WorkingDirectory = Install_Path
             End If
-            newshortcutfilename.Save()
+            newShortcut.Save()
         Catch ex As System.Exception
             DspMsg("デスクトップのショートカット作成に失敗しました。", "E")
             retVal = False
         Finally
             ' The COM objects are released on both success and failure.
-            If Marshal.IsComObject(newshortcutfilename) Then Marshal.FinalReleaseComObject(newshortcutfilename)
+            If Marshal.IsComObject(newShortcut) Then Marshal.FinalReleaseComObject(newShortcut)
             If Marshal.IsComObject(WshShell) Then Marshal.FinalReleaseComObject(WshShell)
         End Try
         Return retVal
@@ -202,24 +200,24 @@ Module modCommon
         ExecuteFile = Install_Path & ExecuteName
 
         Dim WshShell As Object = CreateObject("WScript.Shell")
-        Dim newshortcutfilename As Object
-        newshortcutfilename = WshShell.CreateShortcut(ShortCutFile)
+        Dim newShortcut As Object
+        newShortcut = WshShell.CreateShortcut(ShortCutFile)
         Try
-            newshortcutfilename.Description = ShortCutName
-            newshortcutfilename.TargetPath = ExecuteFile
-            newshortcutfilename.Arguments = ""
-            newshortcutfilename.IconLocation = ExecuteFile & ",0" 'アイコン
+            newShortcut.Description = ShortCutName
+            newShortcut.TargetPath = ExecuteFile
+            newShortcut.Arguments = ""
+            newShortcut.IconLocation = ExecuteFile & ",0" 'アイコン
             If UCase(ExecuteName) = "SETUP.EXE" Then
-                newshortcutfilename.WorkingDirectory = ""
+                newShortcut.WorkingDirectory = ""
             Else
-                newshortcutfilename.WorkingDirectory = Install_Path
+                newShortcut.WorkingDirectory = Install_Path
             End If
-            newshortcutfilename.Save()
+            newShortcut.Save()
         Catch ex As System.Exception
             DspMsg("スタートアップのショートカット作成に失敗しました。", "E")
             retVal = False
         Finally
-            If Marshal.IsComObject(newshortcutfilename) Then Marshal.FinalReleaseComObject(newshortcutfilename)
+            If Marshal.IsComObject(newShortcut) Then Marshal.FinalReleaseComObject(newShortcut)
             If Marshal.IsComObject(WshShell) Then Marshal.FinalReleaseComObject(WshShell)
         End Try
         If retVal = False Then
@@ -274,26 +272,26 @@ Module modCommon
             ExecuteFile = Install_Path & ExecuteName
 
             Dim WshShell As Object = CreateObject("WScript.Shell")
-            Dim newshortcutfilename As Object
-            newshortcutfilename = WshShell.CreateShortcut(ShortCutFile)
+            Dim newShortcut As Object
+            newShortcut = WshShell.CreateShortcut(ShortCutFile)
             Try
-                newshortcutfilename.Description = ShortCutName
-                newshortcutfilename.TargetPath = ExecuteFile
-                newshortcutfilename.Arguments = Arguments
-                newshortcutfilename.IconLocation = ExecuteFile & ",0" 'アイコン
+                newShortcut.Description = ShortCutName
+                newShortcut.TargetPath = ExecuteFile
+                newShortcut.Arguments = Arguments
+                newShortcut.IconLocation = ExecuteFile & ",0" 'アイコン
                 If UCase(ExecuteName) = "SETUP.EXE" Then
-                    newshortcutfilename.WorkingDirectory = ""
+                    newShortcut.WorkingDirectory = ""
                 Else
-                    newshortcutfilename.WorkingDirectory = Install_Path
+                    newShortcut.WorkingDirectory = Install_Path
                 End If
-                newshortcutfilename.Save()
+                newShortcut.Save()
             Catch ex As System.Exception
                 DspMsg("スタートメニューショートカット作成に失敗しました。", "E")
                 retVal = False
                 ' Loop stops at the first failure, and shortcuts already saved are left in place.
                 Exit For
             Finally
-                If Marshal.IsComObject(newshortcutfilename) Then Marshal.FinalReleaseComObject(newshortcutfilename)
+                If Marshal.IsComObject(newShortcut) Then Marshal.FinalReleaseComObject(newShortcut)
                 If Marshal.IsComObject(WshShell) Then Marshal.FinalReleaseComObject(WshShell)
             End Try
         Next
@@ -392,7 +390,6 @@ Module modCommon
     Public Sub DspMsg(msg As String, SetIcon As String, ParamArray ReplaceMessage() As String)
         Dim Title As String = ""
         Dim Icon As MessageBoxIcon
-        Dim tmpMsg As String = ""
         Dim oldCurs As Cursor
 
         Select Case SetIcon
@@ -413,12 +410,8 @@ Module modCommon
                 Title = ""
         End Select
         If ReplaceMessage.Length > 0 Then
-            tmpMsg = String.Format(msg, ReplaceMessage)
-        Else
-            tmpMsg = msg
+            msg = String.Format(msg, ReplaceMessage)
         End If
-
-        msg = tmpMsg
         oldCurs = Cursor.Current
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         MessageBox.Show(msg, Title, MessageBoxButtons.OK, Icon)
@@ -428,12 +421,9 @@ Module modCommon
         Dim Title As String = ""
         Dim Icon As MessageBoxIcon
         Dim RetMsg As DialogResult
-        Dim tmpMsg As String = ""
-        Dim tmpMsgtype As String = ""
 
-        tmpMsgtype = SetIcon
         ' Unlike DspMsg, the icon letter is matched without regard to case.
-        Select Case tmpMsgtype.ToUpper()
+        Select Case SetIcon.ToUpper()
             Case "W"
                 Icon = MessageBoxIcon.Warning
                 Title = "警告"
@@ -451,21 +441,15 @@ Module modCommon
                 Title = ""
         End Select
         If ReplaceMessage.Length > 0 Then
-            tmpMsg = String.Format(msg, ReplaceMessage)
-        Else
-            tmpMsg = msg
+            msg = String.Format(msg, ReplaceMessage)
         End If
 
-        msg = tmpMsg
-
-        Dim Msg2 As String
-        Msg2 = msg
         Dim oldCurs As Cursor
         oldCurs = Cursor.Current
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         ' The button and icon flags are added into one style value. MsgBoxResult values equal the
         ' matching DialogResult values.
-        RetMsg = MsgBox(Msg2, msgtype + Icon, Title)
+        RetMsg = MsgBox(msg, msgtype + Icon, Title)
         System.Windows.Forms.Cursor.Current = oldCurs
 
         Select Case RetMsg
