@@ -23,19 +23,18 @@ Public Class PercentageProgressBar
         If m.Msg = WM_PAINT Then
             ' E.g. Value 30, Minimum 0 and Maximum 120 give 0.25, drawn as "25%". Maximum equal to
             ' Minimum gives 0%.
-            Dim pa As Double = If(Maximum = Minimum, 0, CDbl(Value - Minimum) / _
-                CDbl(Maximum - Minimum))
+            Dim pa As Double = If(Maximum = Minimum, 0, (Value - Minimum) / (Maximum - Minimum))
 
             Dim s As String = String.Format("{0}%", CInt(pa * 100.0))
 
             '文字列の色と書式を指定
             Dim clr As Color = SystemColors.ControlText
-            Const htmlf As TextFormatFlags = TextFormatFlags.SingleLine _
+            Const flags As TextFormatFlags = TextFormatFlags.SingleLine _
                 Or TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter
 
             '文字列を描画
             Dim g As Graphics = CreateGraphics()
-            TextRenderer.DrawText(g, s, Font, ClientRectangle, clr, htmlf)
+            TextRenderer.DrawText(g, s, Font, ClientRectangle, clr, flags)
             g.Dispose()
         End If
     End Sub

@@ -50,7 +50,7 @@ Public Class PopClient
             If tls1 = 0 And tls11 = 0 And tls12 = 0 And tls13 = 0 Then
             Else
                 Net.ServicePointManager.SecurityProtocol = CType(0, System.Net.SecurityProtocolType) _
-                                                         Or IIf(tls13 = 1, CType(&H3000, System.Net.SecurityProtocolType), 0) _
+                                                         Or IIf(tls13 = 1, Net.SecurityProtocolType.Tls13, 0) _
                                                          Or IIf(tls12 = 1, Net.SecurityProtocolType.Tls12, 0) _
                                                          Or IIf(tls11 = 1, Net.SecurityProtocolType.Tls11, 0) _
                                                          Or IIf(tls1 = 1, Net.SecurityProtocolType.Tls, 0)
@@ -305,18 +305,18 @@ Public Class PopClient
                                 End If
                             End If
                         End If
-                        Dim a As String = ""
+                        Dim sUID As String = ""
                         ' The token after the one containing "UID" is taken, and any non-digits,
                         ' such as a closing parenthesis, are removed. When no such token exists,
                         ' an empty string is added.
                         For i1 As Integer = 0 To Line.Split(" "c).Count - 1
                             If Line.Split(" "c)(i1) Like "*UID*" Then
-                                a = Line.Split(" "c)(i1 + 1)
-                                a = Text.RegularExpressions.Regex.Replace(a, "\D", "")
+                                sUID = Line.Split(" "c)(i1 + 1)
+                                sUID = Text.RegularExpressions.Regex.Replace(sUID, "\D", "")
                                 Exit For
                             End If
                         Next
-                        lst.Add(a)
+                        lst.Add(sUID)
                     End If
                 Next
                 DebugLog.Add("メールサーバーに" & lst.Count & "件有り")
@@ -400,16 +400,16 @@ Public Class PopClient
                                 End If
                             End If
                         End If
-                        Dim a As String = ""
+                        Dim sSize As String = ""
                         For i1 As Integer = 0 To Line.Split(" "c).Count - 1
                             If Line.Split(" "c)(i1) Like "*RFC822.SIZE*" Then
-                                a = Line.Split(" "c)(i1 + 1)
-                                a = Text.RegularExpressions.Regex.Replace(a, "\D", "")
+                                sSize = Line.Split(" "c)(i1 + 1)
+                                sSize = Text.RegularExpressions.Regex.Replace(sSize, "\D", "")
                                 Exit For
                             End If
                         Next
                         ' サイズの無い行（"* 4 EXISTS" など）は GetList の空の UID と並びを合わせて 0
-                        lst.Add(CInt(Val(a)))
+                        lst.Add(CInt(Val(sSize)))
                     End If
                 Next
                 DebugLog.Add("メールサーバーに" & lst.Count & "件有り")
@@ -506,15 +506,13 @@ Public Class PopClient
                         Dim lines As String() = s1.Split(New String() {vbCrLf}, StringSplitOptions.None)
                         If Readed = "" Then
                             If lines.Length > 4 Then
-                                Dim newText As String = String.Join(vbCrLf, lines.Take(lines.Length - 4))
-                                s1 = newText
+                                s1 = String.Join(vbCrLf, lines.Take(lines.Length - 4))
                             Else
                                 s1 = ""
                             End If
                         Else
                             If lines.Length > 3 Then
-                                Dim newText As String = String.Join(vbCrLf, lines.Take(lines.Length - 3))
-                                s1 = newText
+                                s1 = String.Join(vbCrLf, lines.Take(lines.Length - 3))
                             Else
                                 s1 = ""
                             End If
@@ -619,15 +617,13 @@ Public Class PopClient
                     ' 既読にした FLAGS の行が本文の後に別に来る時だけ４行除く（FLAGS が同じ行に入るサーバーもある）
                     If Readed = "" AndAlso lines.Length > 4 AndAlso lines(lines.Length - 3).StartsWith("*") Then
                         If lines.Length > 4 Then
-                            Dim newText As String = String.Join(vbCrLf, lines.Take(lines.Length - 4))
-                            s1 = newText
+                            s1 = String.Join(vbCrLf, lines.Take(lines.Length - 4))
                         Else
                             s1 = ""
                         End If
                     Else
                         If lines.Length > 3 Then
-                            Dim newText As String = String.Join(vbCrLf, lines.Take(lines.Length - 3))
-                            s1 = newText
+                            s1 = String.Join(vbCrLf, lines.Take(lines.Length - 3))
                         Else
                             s1 = ""
                         End If

@@ -15,7 +15,7 @@ Public Class StartMenus
     Inherits ContextMenuStrip
 
 #Region "フィールド"
-    'Ex-1: glow のアニメを管理するフィールド
+    'glow のアニメを管理するフィールド
     Private ReadOnly _animationTimer As Timer
     ''' <summary>
     ''' X position of the glow, measured from the item background's left edge at 26. A negative
@@ -31,7 +31,7 @@ Public Class StartMenus
     <DefaultValue("Ez-MailChecker")>
     Public Property VerticalTitle() As String
 
-    ' Ex-1 拡張プロパティ
+    ' 拡張プロパティ
     <Browsable(True), Category("Glow")>
     <DefaultValue(True)> Public Property GlowEnabled() As Boolean
     <Browsable(True), Category("Glow")>

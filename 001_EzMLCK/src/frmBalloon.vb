@@ -162,15 +162,15 @@ Public Class frmBalloon
                                     ' The working directory is the parent of the program's folder
                                     ' plus "\Shared", else "\Mail", else none. For example,
                                     ' C:\A\B\wlmail.exe gives C:\A\Shared.
-                                    Dim _Pp As String = IO.Path.GetDirectoryName(wMailer)
-                                    Dim _AppP As String = Mid(_Pp, 1, _Pp.LastIndexOf("\")) & "\Shared"
-                                    If IO.Directory.Exists(_AppP) = False Then
-                                        _AppP = Mid(_Pp, 1, _Pp.LastIndexOf("\")) & "\Mail"
-                                        If IO.Directory.Exists(_AppP) = False Then
-                                            _AppP = ""
+                                    Dim _MailerDir As String = IO.Path.GetDirectoryName(wMailer)
+                                    Dim _WorkDir As String = Mid(_MailerDir, 1, _MailerDir.LastIndexOf("\")) & "\Shared"
+                                    If IO.Directory.Exists(_WorkDir) = False Then
+                                        _WorkDir = Mid(_MailerDir, 1, _MailerDir.LastIndexOf("\")) & "\Mail"
+                                        If IO.Directory.Exists(_WorkDir) = False Then
+                                            _WorkDir = ""
                                         End If
                                     End If
-                                    _ProcessInfo.WorkingDirectory = _AppP
+                                    _ProcessInfo.WorkingDirectory = _WorkDir
                                 End If
 
                                 'EXE以外で実行
@@ -253,15 +253,15 @@ Public Class frmBalloon
                             _ProcessInfo.UseShellExecute = False
 
                             If UCase(IO.Path.GetFileName(_ProcessInfo.FileName)) = "WLMAIL.EXE" Then
-                                Dim _Pp As String = IO.Path.GetDirectoryName(wMailer)
-                                Dim _AppP As String = Mid(_Pp, 1, _Pp.LastIndexOf("\")) & "\Shared"
-                                If IO.Directory.Exists(_AppP) = False Then
-                                    _AppP = Mid(_Pp, 1, _Pp.LastIndexOf("\")) & "\Mail"
-                                    If IO.Directory.Exists(_AppP) = False Then
-                                        _AppP = ""
+                                Dim _MailerDir As String = IO.Path.GetDirectoryName(wMailer)
+                                Dim _WorkDir As String = Mid(_MailerDir, 1, _MailerDir.LastIndexOf("\")) & "\Shared"
+                                If IO.Directory.Exists(_WorkDir) = False Then
+                                    _WorkDir = Mid(_MailerDir, 1, _MailerDir.LastIndexOf("\")) & "\Mail"
+                                    If IO.Directory.Exists(_WorkDir) = False Then
+                                        _WorkDir = ""
                                     End If
                                 End If
-                                _ProcessInfo.WorkingDirectory = _AppP
+                                _ProcessInfo.WorkingDirectory = _WorkDir
                             End If
 
                             'EXE以外で実行
@@ -467,18 +467,18 @@ Public Class frmBalloon
 
     Private Sub Balloon_Text(ByVal OwnerPanel As Panel, ByVal MailData As List(Of String), ByVal e As System.Windows.Forms.PaintEventArgs)
 
-        Dim Margin As Integer = Moji_Height  
+        Dim Line_Height As Integer = Moji_Height  
         Dim Moji As Integer = 16
 
         Dim isUrllink As Boolean = False
         Dim ismailNoLink As Boolean = False
 
-        Dim OneLine As Integer = gMailData.Count
-        Dim Row As Integer = OneLine + 1
+        Dim Line_Cnt As Integer = gMailData.Count
+        Dim Row As Integer = Line_Cnt + 1
 
         ' Any exception ends drawing of the remaining rows without a message.
         Try
-            For ii As Integer = 0 To OneLine - 1
+            For ii As Integer = 0 To Line_Cnt - 1
                 Dim StrData As String = gMailData(ii)
                 Dim HeaderData As String = Mid(StrData, 1, 1)
                 Dim LineData As String = Mid(StrData, 3)
@@ -496,17 +496,17 @@ Public Class frmBalloon
                 ' Mid(StrData, 3).
                 If InStr(Mid(StrData, 1, 2), ",") = 0 Then
                     LineData = StrData
-                    Draw_Text(8, ii * Margin + 8, FontSize, FontStyle.Regular, LineData, e)
+                    Draw_Text(8, ii * Line_Height + 8, FontSize, FontStyle.Regular, LineData, e)
                     Continue For
                 End If
 
                 Select Case HeaderData.Trim
 
                     Case ""
-                        If OneLine = 1 Then
+                        If Line_Cnt = 1 Then
                             Draw_Text(8, 12, FontSize, FontStyle.Regular, LineData, e)
                         Else
-                            Draw_Text(8, ii * Margin + 8, FontSize, FontStyle.Regular, LineData, e)
+                            Draw_Text(8, ii * Line_Height + 8, FontSize, FontStyle.Regular, LineData, e)
                         End If
 
                     Case "U"
@@ -560,18 +560,18 @@ Public Class frmBalloon
                             ismailNoLink = True
                         End If
 
-                        Draw_Text(8, ii * Margin + 8, FontSize, FontStyle.Underline, DspName & MailAddress & "様", e)
+                        Draw_Text(8, ii * Line_Height + 8, FontSize, FontStyle.Underline, DspName & MailAddress & "様", e)
 
                         ' Stops drawing once a row two lines below the next would no longer fit.
-                        ' For example, with Margin 16 and Height 80, drawing ends after row 1,
+                        ' For example, with Line_Height 16 and Height 80, drawing ends after row 1,
                         ' since (1+3)*16+8 = 72 and (2+3)*16+8 = 88.
-                        If CBool((ii + 3) * Margin + 8 < PanelBalloon.Height) = False Then
+                        If ((ii + 3) * Line_Height + 8 < PanelBalloon.Height) = False Then
                             Exit For  
                         End If
 
                     Case "K"
 
-                        Draw_Text(8, ii * Margin + 8, FontSize, FontStyle.Bold, LineData, e)
+                        Draw_Text(8, ii * Line_Height + 8, FontSize, FontStyle.Bold, LineData, e)
 
                     Case Else
 
@@ -585,26 +585,26 @@ Public Class frmBalloon
 
                         ' When the text row is shorter than the 16 px icon, no centering offset is
                         ' applied and the icon overflows the row.
-                        If Margin - 16 < 0 Then
-                            Draw_Image(8, ii * Margin + 8, Convert.ToInt32(HeaderData, 16), OwnerPanel, e)
+                        If Line_Height - 16 < 0 Then
+                            Draw_Image(8, ii * Line_Height + 8, Convert.ToInt32(HeaderData, 16), OwnerPanel, e)
                         Else
-                            ' Centers the 16 px icon in a taller row. With Margin 20, the offset
+                            ' Centers the 16 px icon in a taller row. With Line_Height 20, the offset
                             ' is (20-16)/2+1 = 3, so row 2 draws at 2*20+8+3 = 51.
-                            Draw_Image(8, ii * Margin + 8 + ((Margin - 16) / 2) + 1, Convert.ToInt32(HeaderData, 16), OwnerPanel, e)
+                            Draw_Image(8, ii * Line_Height + 8 + ((Line_Height - 16) / 2) + 1, Convert.ToInt32(HeaderData, 16), OwnerPanel, e)
                         End If
 
                         ' The flag is set by the preceding "U" row and cleared after this icon row
                         ' is drawn, so the overlay applies only to the first icon row after that
                         ' sender row.
                         If ismailNoLink = True Then
-                            If Margin - 16 < 0 Then
-                                Draw_Image(13, ii * Margin + 5, 16, OwnerPanel, e)
+                            If Line_Height - 16 < 0 Then
+                                Draw_Image(13, ii * Line_Height + 5, 16, OwnerPanel, e)
                             Else
-                                Draw_Image(13, ii * Margin + 5 + ((Margin - 16) / 2) + 1, 16, OwnerPanel, e)
+                                Draw_Image(13, ii * Line_Height + 5 + ((Line_Height - 16) / 2) + 1, 16, OwnerPanel, e)
                             End If
                         End If
 
-                        Draw_Text(Moji + 8, ii * Margin + 8 + 4, FontSize, FontStyle.Regular, LineData, e)
+                        Draw_Text(Moji + 8, ii * Line_Height + 8 + 4, FontSize, FontStyle.Regular, LineData, e)
                         ismailNoLink = False
 
                 End Select

@@ -79,7 +79,6 @@ Public Class frmBalloonDialog
 
 		'フォームの大きさをメッセージ量に応じて変える
 		'Width
-		Dim Form_Width As Integer
 		Dim Form_Height As Integer
 
 		Dim MailForm_Height As Integer
@@ -98,8 +97,7 @@ Public Class frmBalloonDialog
 			MailForm_Height = 90
 		End If
 
-		Form_Width = MailForm_Width
-		Me.Width = Form_Width + (Margin * 2)
+		Me.Width = MailForm_Width + (Margin * 2)
 
 		'Height
 		Form_Height = MailForm_Height

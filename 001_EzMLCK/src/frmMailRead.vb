@@ -111,7 +111,7 @@ Public Class frmMailRead
         Dim MailPort As Integer
         Dim SSLMode As Integer
 
-        Dim strTimer_ret As String = ""
+        Dim strErr As String = ""
 
 
         Dim msgSize As New Hashtable()
@@ -161,30 +161,25 @@ Public Class frmMailRead
                 End If
 
                 REM TLS設定
-                Dim CoCs As New List(Of String)
-                Dim strTLSVer10 As String = TLS10(i)
-                Dim strTLSVer11 As String = TLS11(i)
-                Dim strTLSVer12 As String = TLS12(i)
-                Dim strTLSVer13 As String = TLS13(i)
                 Dim strTLSVer As String
                 If SSL(i) = 0 Then
                     strTLSVer = "0,0,0,0"
                 Else
-                    strTLSVer = strTLSVer10 & "," & strTLSVer11 & "," & strTLSVer12 & "," & strTLSVer13
+                    strTLSVer = TLS10(i) & "," & TLS11(i) & "," & TLS12(i) & "," & TLS13(i)
                 End If
 
-                pop = New PopClient(UserName, Host, MailPort, SSLMode, strTLSVer, strTimer_ret)
-                If strTimer_ret <> "" Then GoTo Next_i
+                pop = New PopClient(UserName, Host, MailPort, SSLMode, strTLSVer, strErr)
+                If strErr <> "" Then GoTo Next_i
 
-                Dim Imap_Exfolder As String = ""
+                Dim strSubject As String = ""
 
 
                 Try
-                    pop.Login(DspName, Pass, strTimer_ret, 3)
-                    If strTimer_ret <> "" Then GoTo Next_i
+                    pop.Login(DspName, Pass, strErr, 3)
+                    If strErr <> "" Then GoTo Next_i
 
-                    Dim HeaderList As ArrayList = pop.GetList(strTimer_ret)
-                    Dim SizeList As List(Of Integer) = pop.GetListSize(strTimer_ret)
+                    Dim HeaderList As ArrayList = pop.GetList(strErr)
+                    Dim SizeList As List(Of Integer) = pop.GetListSize(strErr)
 
                     ToolStripProgressBar.Maximum = HeaderList.Count
                     ToolStripProgressBar1.Value = 0
@@ -198,9 +193,9 @@ Public Class frmMailRead
                         If HeaderList(j) = "" Then Continue For
 
                         Dim msgBuf As String = ""
-                        Dim str As String = pop.GetMail2(HeaderList(j), msgBuf, strTimer_ret)
+                        Dim str As String = pop.GetMail2(HeaderList(j), msgBuf, strErr)
 
-                        If strTimer_ret <> "" Then Continue For
+                        If strErr <> "" Then Continue For
 
                         If InStr(str, vbCrLf & vbCrLf) = 0 Then
                             str = str & vbCrLf & vbCrLf
@@ -210,7 +205,7 @@ Public Class frmMailRead
 
                         Dim FROM As String = MailHeader.Decode(mailData.Header("From:")(0))
                         Dim TO_mail As String = MailHeader.Decode(mailData.Header("To:")(0))
-                        Imap_Exfolder = MailHeader.Decode(mailData.Header("Subject:")(0))
+                        strSubject = MailHeader.Decode(mailData.Header("Subject:")(0))
                         Dim CC As String = MailHeader.Decode(mailData.Header("CC:")(0))
                         Dim REPLYTO As String = MailHeader.Decode(mailData.Header("Reply-To:")(0))
                         Dim kakkoInt As Integer = InStr(REPLYTO, "<")
@@ -242,7 +237,7 @@ Public Class frmMailRead
                         Dim tmpFili As New TKMP.Reader.MailReader(gTempPath & "EzML_MailData\WORK.txt", False)
                         Dim MessageId_Header As String = tmpFili.HeaderCollection("Message-Id")
                         If MessageId_Header = "" Then
-                            MessageId_Header = modCommon.CreateMD5(Imap_Exfolder & mailData.Header("Date:")(0))
+                            MessageId_Header = modCommon.CreateMD5(strSubject & mailData.Header("Date:")(0))
                         End If
                         Dim MailFileName As String = FileNameToMail(MessageId_Header)
 
@@ -290,7 +285,7 @@ Public Class frmMailRead
                         Call DB_Close()
 
                         Dim lvitem(5) As String
-                        lvitem(colIndex.colSubject) = Imap_Exfolder
+                        lvitem(colIndex.colSubject) = strSubject
                         lvitem(colIndex.colFrom) = FROM
                         lvitem(colIndex.colDate) = DATE_mail
                         lvitem(colIndex.colSize) = SizeList(j).ToString("#,##0")
@@ -309,12 +304,12 @@ Public Class frmMailRead
 
                     Next
 
-                    pop.Del_Execute(strTimer_ret)
+                    pop.Del_Execute(strErr)
 
                 Catch ex As Exception
-                    modCommon.DspMsg(ex.Message & vbCrLf & Imap_Exfolder, "E")
+                    modCommon.DspMsg(ex.Message & vbCrLf & strSubject, "E")
                 Finally
-                    pop.Close(strTimer_ret)
+                    pop.Close(strErr)
                 End Try
 
 Next_i:
@@ -343,7 +338,7 @@ Next_i:
         Dim Pass As String
         Dim MailPort As Integer
         Dim SSLMode As Integer
-        Dim strTimer_ret As String = ""
+        Dim strErr As String = ""
         Dim msgSize As New Hashtable()
         Dim strSubject As String = ""
 
@@ -377,29 +372,24 @@ Next_i:
                 End If
 
                 REM TLS設定
-                Dim CoCs As New List(Of String)
-                Dim strTLSVer10 As String = TLS10(i)
-                Dim strTLSVer11 As String = TLS11(i)
-                Dim strTLSVer12 As String = TLS12(i)
-                Dim strTLSVer13 As String = TLS13(i)
                 Dim strTLSVer As String
                 If SSL(i) = 0 Then
                     strTLSVer = "0,0,0,0"
                 Else
-                    strTLSVer = strTLSVer10 & "," & strTLSVer11 & "," & strTLSVer12 & "," & strTLSVer13
+                    strTLSVer = TLS10(i) & "," & TLS11(i) & "," & TLS12(i) & "," & TLS13(i)
                 End If
 
-                Dim pop As New PopClient(UserName, Host, MailPort, SSLMode, strTLSVer, strTimer_ret)
+                Dim pop As New PopClient(UserName, Host, MailPort, SSLMode, strTLSVer, strErr)
 
-                If strTimer_ret <> "" Then GoTo NextIT
+                If strErr <> "" Then GoTo NextIT
 
                 strSubject = ""
 
                 Try
-                    pop.Login(DspName, Pass, strTimer_ret, 3)
-                    If strTimer_ret <> "" Then GoTo NextIT
+                    pop.Login(DspName, Pass, strErr, 3)
+                    If strErr <> "" Then GoTo NextIT
 
-                    Dim HeaderList As ArrayList = pop.GetList(strTimer_ret)
+                    Dim HeaderList As ArrayList = pop.GetList(strErr)
 
                     ToolStripProgressBar.Maximum = HeaderList.Count
 
@@ -410,8 +400,8 @@ Next_i:
                         If HeaderList(j) = "" Then Continue For
 
                         Dim msgBuf As String = ""
-                        Dim str As String = pop.GetMail2(HeaderList(j), msgBuf, strTimer_ret)
-                        If strTimer_ret <> "" Then Continue For
+                        Dim str As String = pop.GetMail2(HeaderList(j), msgBuf, strErr)
+                        If strErr <> "" Then Continue For
 
                         Dim mailData As New Mail(str)
 
@@ -429,19 +419,19 @@ Next_i:
                         End If
 
                         For Each li As ListViewItem In ListView.CheckedItems
-                            If li.SubItems(5).Text = MessageId_Header Then
-                                pop.Del(HeaderList(j), strTimer_ret)
+                            If li.SubItems(colIndex.colMesssageID).Text = MessageId_Header Then
+                                pop.Del(HeaderList(j), strErr)
                             End If
                         Next
 
                     Next
 
-                    pop.Del_Execute(strTimer_ret)
+                    pop.Del_Execute(strErr)
 
                 Catch ex As Exception
                     modCommon.DspMsg(ex.Message & vbCrLf & strSubject, "E")
                 Finally
-                    pop.Close(strTimer_ret)
+                    pop.Close(strErr)
                 End Try
 
 NextIT:
@@ -649,10 +639,9 @@ NextIT:
 
         Dim MessageId_Header As String = MailMessageID(nowSelect)
 
-        Dim str_rtf As String = ListView1.SelectedItems(0).Text
+        Dim sFileName As String = ListView1.SelectedItems(0).Text
 
-        Dim pInfo As System.Diagnostics.Process = _
-            System.Diagnostics.Process.Start(gTempPath & "EzML_MailData\Archive\" & FileNameToMail(MessageId_Header) & "\" & str_rtf)
+        System.Diagnostics.Process.Start(gTempPath & "EzML_MailData\Archive\" & FileNameToMail(MessageId_Header) & "\" & sFileName)
 
     End Sub
 

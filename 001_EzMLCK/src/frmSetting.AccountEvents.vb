@@ -406,8 +406,8 @@ Partial Public Class frmSetting
 
     Private Sub MailCheck(i As Integer)
 
-        Dim Port As Integer
-        Dim protocol As String = ""
+        Dim SSLMode As Integer
+        Dim strErr As String = ""
         Dim sIdentity As String
         Dim sServer As String
         Dim sAccount As String
@@ -419,15 +419,15 @@ Partial Public Class frmSetting
 
             set_Screen_MousePointer(Cursors.WaitCursor, True)
 
-            ' Port here is a mode code, not the port number: 0 = POP3, 1 = POP3+SSL, 2 = IMAP4, 3
-            ' = IMAP4+SSL. With neither radio checked it stays at its default of 0.
-            If Array_RadioButton("rbtPop3_" & i.ToString).Checked Then Port = 0
-            If Array_RadioButton("rbtIMAP4_" & i.ToString).Checked Then Port = 2
+            ' SSLMode is the connection mode: 0 = POP3, 1 = POP3+SSL, 2 = IMAP4, 3 = IMAP4+SSL.
+            ' With neither radio checked it stays at its default of 0.
+            If Array_RadioButton("rbtPop3_" & i.ToString).Checked Then SSLMode = 0
+            If Array_RadioButton("rbtIMAP4_" & i.ToString).Checked Then SSLMode = 2
             If Array_CheckBox("chkSSL_" & i.ToString).Checked Then
                 ' The POP3 test runs first and turns 0 into 1, so the IMAP4 test below cannot also
                 ' fire for a POP3 account.
-                If Port = 0 Then Port = 1
-                If Port = 2 Then Port = 3
+                If SSLMode = 0 Then SSLMode = 1
+                If SSLMode = 2 Then SSLMode = 3
             End If
 
             sIdentity = Array_TextBox("txtIdentity_" & i.ToString).Text
@@ -436,7 +436,7 @@ Partial Public Class frmSetting
             sPassword = Array_TextBox("txtPassWord_" & i.ToString).Text
             ' CInt throws on an empty or non-numeric port, and the Catch below turns that into the
             ' error message shown to the user.
-            Dim sPort As Integer = CInt(Array_TextBox("txtPort_" & i.ToString).Text)
+            Dim iPort As Integer = CInt(Array_TextBox("txtPort_" & i.ToString).Text)
 
             Dim TLS10 As String = IIf(Array_CheckBox("chkTLS10_" & i.ToString).Checked, "1", "0")
             Dim TLS11 As String = IIf(Array_CheckBox("chkTLS11_" & i.ToString).Checked, "1", "0")
@@ -446,34 +446,34 @@ Partial Public Class frmSetting
             ' ticked this gives "0,0,1,1".
             Dim sTLS As String = TLS10 & "," & TLS11 & "," & TLS12 & "," & TLS13
 
-            ' protocol starts empty and is read back as the failure text. A non-empty value after
+            ' strErr starts empty and is read back as the failure text. A non-empty value after
             ' the constructor or Login is treated as an error, and an empty one as success.
-            Dim oPopClient As New PopClient(sIdentity, sServer, sPort, Port, sTLS, protocol)
-            If protocol = "" Then
+            Dim oPopClient As New PopClient(sIdentity, sServer, iPort, SSLMode, sTLS, strErr)
+            If strErr = "" Then
 
-                Const iBoxNo As Integer = 1
-                oPopClient.Login(sAccount, sPassword, protocol, iBoxNo)
-                If protocol <> "" Then
+                Const iRetry As Integer = 1
+                oPopClient.Login(sAccount, sPassword, strErr, iRetry)
+                If strErr <> "" Then
                     ' Close is called on both paths, so the session is closed whether Login
                     ' reported an error or not; only success shows the confirmation.
-                    oPopClient.Close(protocol)
+                    oPopClient.Close(strErr)
                 Else
-                    oPopClient.Close(protocol)
+                    oPopClient.Close(strErr)
                     MessageBox.Show("接続出来ました。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             End If
 
         Catch ex As Exception
-            ' Exceptions are folded into protocol, so every failure, thrown or reported, reaches
+            ' Exceptions are folded into strErr, so every failure, thrown or reported, reaches
             ' the single error box after the Finally.
-            protocol = ex.Message
+            strErr = ex.Message
         Finally
             set_Screen_MousePointer(Cursors.Hand, False)
         End Try
 
         ' This box is shown after the Try, so the cursor has already been reset when it appears.
-        If protocol <> "" Then
-            MessageBox.Show("接続に失敗しました。" & vbCrLf & "設定内容を確認して下さい。" & vbCrLf & vbCrLf & protocol, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        If strErr <> "" Then
+            MessageBox.Show("接続に失敗しました。" & vbCrLf & "設定内容を確認して下さい。" & vbCrLf & vbCrLf & strErr, "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
 
     End Sub

@@ -25,7 +25,7 @@ Module modSQLite
             If IsNumeric(FieldName) Then
                 Column_No = CInt(FieldName)
             Else
-                Column_No = sqlReadBuf_Wk.GetOrdinal(FieldName.ToString())
+                Column_No = sqlReadBuf_Wk.GetOrdinal(FieldName)
             End If
 
             '   無効な項目を指定されている？
@@ -66,17 +66,12 @@ Module modSQLite
 
         If System.IO.File.Exists(System.IO.Path.Combine(gAppData_Path, "EZML.db")) = False Then Exit Sub
 
-        Dim Buf_Wk As String
-        Dim ConnectionStrings_Wk As String
-
         ' An open connection is closed first because its connection string cannot be changed while
         ' open.
         If SQLite.State = ConnectionState.Open Then SQLite.Close()
 
         '   内容ＤＢ
-        Buf_Wk = System.IO.Path.Combine(gAppData_Path, "EZML.db")
-        ConnectionStrings_Wk = "Version=3;" & "Data Source=" & Buf_Wk & ";New=False;Compress=True;"
-        SQLite.ConnectionString = ConnectionStrings_Wk
+        SQLite.ConnectionString = "Version=3;" & "Data Source=" & System.IO.Path.Combine(gAppData_Path, "EZML.db") & ";New=False;Compress=True;"
         SQLite.Open()
 
     End Sub
@@ -130,7 +125,7 @@ Module modSQLite
 
         Dim sSQL As String = ""
         Dim Buf_Cnt As Integer
-        Dim Return_Cnt As Boolean = False
+        Dim blnFound As Boolean = False
 
         sSQL = ""
         sSQL = sSQL & "SELECT Count(*) as CNT" & vbCrLf
@@ -149,9 +144,9 @@ Module modSQLite
                 Buf_Cnt = CType(sqlData(sqlReader, "CNT").Trim, Int32)
 
                 If Buf_Cnt = 0 Then
-                    Return_Cnt = False
+                    blnFound = False
                 Else
-                    Return_Cnt = True
+                    blnFound = True
                 End If
 
             End While
@@ -162,7 +157,7 @@ Module modSQLite
 
         End Try
 
-        Return Return_Cnt
+        Return blnFound
 
     End Function
     Public Sub Write_MessageeID(ByVal sMessageID As String)
