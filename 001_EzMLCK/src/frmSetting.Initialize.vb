@@ -26,13 +26,11 @@ Partial Public Class frmSetting
 
         'メールの一覧を表示しているフォームの存在をチェック
         Dim frmType As Type = GetType(frmMailRead)
-        Dim isExists As Boolean = False
         ' Disposing a form takes it out of Application.OpenForms, so the loop stops right after
         ' the first frmMailRead it finds rather than enumerating a collection that has just
         ' changed.
         For Each f As Form In Application.OpenForms
             If f.GetType() Is frmType Then
-                isExists = True
                 '強制終了
                 f.Dispose()
                 f = Nothing
@@ -54,10 +52,8 @@ Partial Public Class frmSetting
     Private Sub frmSetting_Closed(sender As Object, e As EventArgs) Handles MyBase.FormClosed
         'メールの一覧を表示しているフォームの存在をチェック
         Dim frmType As Type = GetType(frmMailRead)
-        Dim isExists As Boolean = False
         For Each f As Form In Application.OpenForms
             If f.GetType() Is frmType Then
-                isExists = True
                 '強制終了
                 f.Dispose()
                 f = Nothing
